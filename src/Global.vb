@@ -115,7 +115,7 @@ Module [Global]
                 Exit Function
             End If
 
-            imgDestination = Image.FromFile(FilePath)
+            imgDestination = Image.FromStream(New MemoryStream(File.ReadAllBytes(FilePath)))
         Else
             imgDestination = New Bitmap(PicBox.Image)
         End If

@@ -72,7 +72,9 @@ Public Class frmManual
             eps.Param(0) = New System.Drawing.Imaging.EncoderParameter(System.Drawing.Imaging.Encoder.Quality, lCompression)
             Dim ici As System.Drawing.Imaging.ImageCodecInfo
             ici = GetEncoderInfo("image/jpeg")
-            image.Save(szFileName, ici, eps)
+            Using fs As New FileStream(szFileName, FileMode.Create)
+                image.Save(fs, ici, eps)
+            End Using
         Catch
         End Try
     End Sub
@@ -105,7 +107,7 @@ Public Class frmManual
         ' movie do not merge with this one.
         fMovies.ClearScreen(False)
         If imgCover.Image Is Nothing Then
-            fMovies.DrawBox(imgCover, "Cover Not Available")
+            fMovies.DrawBox(fMovies.imgCover, "Cover Not Available")
         Else
             fMovies.ImageName = txtCoverFileName.Text & ".jpg"
             ' The cover is written to the Covers folder first. ImageName on the target form holds

@@ -98,7 +98,7 @@ Public Class frmSearch
                         'if we already have this movie title/id in our listview
                         If match.Groups(2).Value = "view previous title" Or _
                             match.Groups(2).Value = "view next title" Or _
-                            match.Groups(2).Value.Substring(0, 4) = "<IMG" Then
+                            match.Groups(2).Value.StartsWith("<IMG") Then
                             bFound = True
                         Else
                             ' A linear scan of the number column keeps each catalogue number in
