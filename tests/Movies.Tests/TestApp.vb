@@ -89,13 +89,14 @@ Friend Module TestApp
                   End Function)
         Dim text As String = CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box))
         Ui(Sub() box.DialogResult = result)
+        WaitUntil(Function() Not Ui(Function() Application.OpenForms.Cast(Of Form)().Contains(box)))
         Return text
     End Function
 
     ''' <summary>
     ''' Raises a control's Click as the user's click does, also on a tab page not in view.
     ''' </summary>
-    Public Sub Click(ByVal c As Control)
+    Public Sub Click(ByVal c As Object)
         c.GetType().GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
     End Sub
 
@@ -157,7 +158,11 @@ Friend Module TestApp
                End If
            End Sub)
         UiBegin(Sub() Click(m.cmdOK))
-        Ui(Sub() Application.DoEvents())
+        WaitClosed(Of Movies.frmManual)()
+    End Sub
+
+    Public Sub WaitClosed(Of T As Form)()
+        WaitUntil(Function() Not Ui(Function() Application.OpenForms.OfType(Of T)().Any()))
     End Sub
 
     ''' <summary>
