@@ -1,6 +1,6 @@
 ' Stand-ins for Internet Explorer's ActiveX web browser control (AxSHDocVw, SHDocVw, mshtml):
 ' the control fetches a page over HTTP in the background and hands on its body's markup; the
-' InternetExplorer program hands an address to the desktop's browser.
+' InternetExplorer program hands an address to the desktop's browser (xdg-open).
 
 Imports System.ComponentModel
 Imports System.IO
@@ -44,7 +44,7 @@ Namespace SHDocVw
         End Property
 
         Public Sub Navigate(ByVal URL As String, ByVal Flags As Object, ByVal TargetFrameName As Object, ByVal PostData As Object) Implements IWebBrowserApp.Navigate
-            System.Diagnostics.Process.Start(URL)
+            System.Diagnostics.Process.Start("xdg-open", """" & URL & """")
         End Sub
     End Class
 

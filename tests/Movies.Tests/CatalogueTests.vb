@@ -167,12 +167,11 @@ Public Class CatalogueTests
         Assert.Equal(2L, Scalar("SELECT Count(*) FROM Movies"))
         UiBegin(Sub() Click(fMain.mnuDelete))
         Answer(DialogResult.Yes)
-        Ui(Sub() Application.DoEvents())
+        WaitUntil(Function() ListTitles().Length = 0)
         Assert.Equal(1L, Scalar("SELECT Count(*) FROM Movies"))
         For Each t As String In {"MovieCast", "Genre", "Writers"}
             Assert.Equal(1L, Scalar("SELECT Count(Distinct MovieID) FROM " & t))
         Next
         Assert.False(File.Exists(Path.Combine(Folder, "Covers", "Alien.jpg")))
-        Assert.Empty(ListTitles())
     End Sub
 End Class
