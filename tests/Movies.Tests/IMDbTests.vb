@@ -48,9 +48,8 @@ Public Class IMDbTests
     End Function
 
     Private Function Opened() As String()
-        WaitUntil(Function() File.Exists(openedFile))
-        Threading.Thread.Sleep(300)
-        Return File.ReadAllLines(openedFile)
+        WaitUntil(Function() File.Exists(openedFile) AndAlso File.ReadAllLines(openedFile).Length >= 2)
+        Return File.ReadAllLines(openedFile).OrderBy(Function(l) l).ToArray()
     End Function
 
     <Fact>
@@ -77,7 +76,7 @@ Public Class IMDbTests
                Click(f.cmdView)
                Click(f.picIMDB)
            End Sub)
-        Assert.Equal({Site & "Title?0234215", Site & "Trailers?0234215"}, Opened().Take(2).ToArray())
+        Assert.Equal({Site & "Title?0234215", Site & "Trailers?0234215"}, Opened())
         Ui(Sub() f.Close())
         WaitClosed(Of Movies.frmSearch)()
     End Sub
@@ -106,6 +105,6 @@ Public Class IMDbTests
                Click(fMain.cmdView)
                Click(fMain.cmdTrailer)
            End Sub)
-        Assert.Equal({Site & "Title?0078748", Site & "Trailers?0078748"}, Opened().Take(2).ToArray())
+        Assert.Equal({Site & "Title?0078748", Site & "Trailers?0078748"}, Opened())
     End Sub
 End Class
