@@ -57,11 +57,7 @@ Public Class CatalogueTests
 
     <Fact>
     Public Sub TrialStopsAtFiftyMovies()
-        Ui(Sub()
-               For i As Integer = 1 To 50
-                   DB.ExNonQuery("INSERT INTO Movies (IMDbNumber, Title, DirectedBy, Plot, [Year], MovieLanguage, Runtime, Cover, Rating, Country, Color) Values ('', 'Movie " & i & "', '', '', '2000', '', '', '', '', '', '')")
-               Next
-           End Sub)
+        InsertMovies(50)
         AddManual("One Too Many", "2001", "Nobody", {}, {}, New String(-1, 1) {})
         Assert.Equal(50L, Scalar("SELECT Count(*) FROM Movies"))
         Assert.Equal(0L, Scalar("SELECT Count(*) FROM Movies WHERE Title = 'One Too Many'"))

@@ -46,7 +46,6 @@ Public Class DataLayerTests
         Dim reader As Object = "not run"
         UiBegin(Sub() reader = DB.DReader("SELECT Title FROM Nowhere"))
         Assert.Contains("no such table", Answer())
-        Ui(Sub() Application.DoEvents())
-        Assert.Null(reader)
+        WaitUntil(Function() reader Is Nothing)
     End Sub
 End Class

@@ -127,7 +127,7 @@ Friend Module TestApp
     ''' <summary>
     ''' Adds a movie through the Manual Add dialog as a user does.
     ''' </summary>
-    Public Sub AddManual(ByVal title As String, ByVal year As String, ByVal director As String, ByVal writers() As String, ByVal genres() As String, ByVal cast(,) As String, Optional ByVal cover As String = Nothing)
+    Public Sub AddManual(ByVal title As String, ByVal year As String, ByVal director As String, ByVal writers() As String, ByVal genres() As String, ByVal cast(,) As String, Optional ByVal cover As String = Nothing, Optional ByVal rating As String = "Rated PG for peril")
         UiBegin(Sub() Click(fMain.cmdManualAdd))
         Dim m As Movies.frmManual = WaitForForm(Of Movies.frmManual)()
         Ui(Sub()
@@ -135,7 +135,7 @@ Friend Module TestApp
                m.txtYear.Text = year
                m.txtDirectedBy.Text = director
                m.txtPlot.Text = "Plot of " & title
-               m.txtRating.Text = "Rated PG for peril"
+               m.txtRating.Text = rating
                m.txtRuntime.Text = "100"
                m.txtLanguage.Text = "English"
                m.txtCountry.Text = "USA"
@@ -159,6 +159,18 @@ Friend Module TestApp
            End Sub)
         UiBegin(Sub() Click(m.cmdOK))
         WaitClosed(Of Movies.frmManual)()
+    End Sub
+
+    ''' <summary>
+    ''' Writes numbered movies straight into the catalogue, for tests that need many.
+    ''' </summary>
+    Public Sub InsertMovies(ByVal count As Integer)
+        Ui(Sub()
+               For i As Integer = 1 To count
+                   DB.ExNonQuery("INSERT INTO Movies (IMDbNumber, Title, DirectedBy, Plot, [Year], MovieLanguage, Runtime, Cover, Rating, Country, Color) Values ('', 'Movie " & i.ToString("00") & "', '', '', '2000', '', '', '', '', '', '')")
+               Next
+               fMain.LoadMovieList()
+           End Sub)
     End Sub
 
     Public Sub WaitClosed(Of T As Form)()
