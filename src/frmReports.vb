@@ -107,7 +107,8 @@ Public Class frmReports
         AllMovieIDs.Clear()
 
         While objDR.Read
-            AllMovieIDs.Add(objDR.GetInt32(0))
+            ' A search on the cast, genres or writers gives a movie once per matching row.
+            If Not AllMovieIDs.Contains(objDR.GetInt32(0)) Then AllMovieIDs.Add(objDR.GetInt32(0))
         End While
         objDR.Close()
         objDR = Nothing

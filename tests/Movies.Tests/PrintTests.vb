@@ -193,6 +193,19 @@ Public Class PrintTests
         Assert.Equal(3, Pages(p).Length)
         ClosePreview(p)
 
+        ' An actor search joins the cast, where Alien has two matching rows.
+        Ui(Sub()
+               fMain.cbField.Text = "Actor"
+               fMain.cbQualifier.Text = "Contains"
+               fMain.txtFilter.Text = "e"
+               Click(fMain.cmdSearch)
+           End Sub)
+        r = OpenReports()
+        Assert.Equal("Current Movie List (3)", Ui(Function() r.rbSecCurrentMovieList.Text))
+        p = Preview(r)
+        Assert.Equal(3, Pages(p).Length)
+        ClosePreview(p)
+
         Ui(Sub() fMain.lvMain.Items(0).Selected = True)
         r = OpenReports()
         p = Preview(r)

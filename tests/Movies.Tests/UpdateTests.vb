@@ -116,7 +116,8 @@ Public Class UpdateTests
         UiBegin(Sub() fMain.mnuCheckUpdates.PerformClick())
         Assert.Equal("Cannot continue no valid URI\URL provided.", Answer())
         Dim f As Movies.frmDownloader = WaitForForm(Of Movies.frmDownloader)()
-        Assert.False(Ui(Function() f.cmdStart.Enabled))
+        ' The form turns Start off once the message is answered.
+        WaitUntil(Function() Not Ui(Function() f.cmdStart.Enabled))
         Ui(Sub() Click(f.cmdClose))
         WaitClosed(Of Movies.frmDownloader)()
     End Sub
