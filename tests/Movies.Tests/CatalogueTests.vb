@@ -78,12 +78,7 @@ Public Class CatalogueTests
     End Sub
 
     Private Shared Function Search(ByVal field As String, ByVal qualifier As String, ByVal text As String) As String()
-        Ui(Sub()
-               fMain.cbField.Text = field
-               fMain.cbQualifier.Text = qualifier
-               fMain.txtFilter.Text = text
-               Click(fMain.cmdSearch)
-           End Sub)
+        SearchList(field, qualifier, text)
         Return ListTitles()
     End Function
 

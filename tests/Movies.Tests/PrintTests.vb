@@ -146,12 +146,7 @@ Public Class PrintTests
             End If
         Next
 
-        Ui(Sub()
-               fMain.cbField.Text = "Year"
-               fMain.cbQualifier.Text = "Less Than"
-               fMain.txtFilter.Text = "2000"
-               Click(fMain.cmdSearch)
-           End Sub)
+        SearchList("Year", "Less Than", "2000")
         Dim current As Movies.frmReports = OpenReports()
         Ui(Sub() current.rbRTListing.Checked = True)
         Assert.Equal({"Alien", "Casablanca"}, ListedTitles(PrintToPdf(current)))
@@ -194,12 +189,7 @@ Public Class PrintTests
         ClosePreview(p)
 
         ' An actor search joins the cast, where Alien has two matching rows.
-        Ui(Sub()
-               fMain.cbField.Text = "Actor"
-               fMain.cbQualifier.Text = "Contains"
-               fMain.txtFilter.Text = "e"
-               Click(fMain.cmdSearch)
-           End Sub)
+        SearchList("Actor", "Contains", "e")
         r = OpenReports()
         Assert.Equal("Current Movie List (3)", Ui(Function() r.rbSecCurrentMovieList.Text))
         p = Preview(r)

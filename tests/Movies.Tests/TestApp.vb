@@ -100,6 +100,18 @@ Friend Module TestApp
         c.GetType().GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
     End Sub
 
+    ''' <summary>
+    ''' Searches the movie list as the search bar does.
+    ''' </summary>
+    Public Sub SearchList(ByVal field As String, ByVal qualifier As String, ByVal text As String)
+        Ui(Sub()
+               fMain.cbField.Text = field
+               fMain.cbQualifier.Text = qualifier
+               fMain.txtFilter.Text = text
+               Click(fMain.cmdSearch)
+           End Sub)
+    End Sub
+
     Public Function Scalar(ByVal sql As String) As Object
         Return Ui(Function() DB.ExScalarQuery(sql))
     End Function
