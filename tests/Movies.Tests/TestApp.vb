@@ -89,7 +89,9 @@ Friend Module TestApp
                   End Function)
         Dim text As String = CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box))
         Ui(Sub() box.DialogResult = result)
-        WaitUntil(Function() Not Ui(Function() Application.OpenForms.Cast(Of Form)().Contains(box)))
+        ' The box leaves OpenForms while its modal loop still runs; ShowDialog has returned, and the
+        ' caller goes on, once the loop has ended and the box's window is gone.
+        WaitUntil(Function() Not box.Modal AndAlso Not box.IsHandleCreated)
         Return text
     End Function
 
@@ -122,9 +124,16 @@ Friend Module TestApp
     End Function
 
     ''' <summary>
-    ''' Empties the catalogue and the Covers folder, so that each test starts from nothing.
+    ''' Empties the catalogue and the Covers folder, so that each test starts from nothing, and
+    ''' closes any dialog that a failed test left open.
     ''' </summary>
     Public Sub ClearCatalogue()
+        Ui(Sub()
+               For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(o) o.Modal).Reverse().ToList()
+                   f.DialogResult = DialogResult.Cancel
+               Next
+           End Sub)
+        WaitUntil(Function() Not Ui(Function() Application.OpenForms.Cast(Of Form)().Any(Function(o) o.Modal)))
         Ui(Sub()
                For Each t As String In {"Movies", "MovieCast", "Genre", "Writers"}
                    DB.ExNonQuery("DELETE FROM " & t)
