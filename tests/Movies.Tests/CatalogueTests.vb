@@ -50,8 +50,7 @@ Public Class CatalogueTests
         UiBegin(Sub() Click(m.cmdOK))
         Assert.Equal("Cover File Name is not valid.", Answer())
         Assert.Equal(2, Ui(Function() m.ManualTabs.SelectedIndex))
-        Ui(Sub() m.Close())
-        WaitClosed(Of Movies.frmManual)()
+        CloseForm(m)
         Assert.Equal(0L, Scalar("SELECT Count(*) FROM Movies"))
     End Sub
 

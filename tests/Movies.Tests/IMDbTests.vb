@@ -23,7 +23,7 @@ Public Class IMDbTests
         Process.Start("chmod", "+x """ & browser & """").WaitForExit()
         Environment.SetEnvironmentVariable("BROWSER", browser)
         File.Delete(openedFile)
-        Threading.Thread.Sleep(1500)
+        WaitForSite(Site & "Find?matrix")
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -60,8 +60,7 @@ Public Class IMDbTests
         Assert.Equal({"Alien|0078748"}, Search(f, "", "0078748"))
         Assert.Empty(Search(f, "Godfather", ""))
         Assert.Equal("No Movies Found. Please change the search.", Ui(Function() f.lblStatus.Text))
-        Ui(Sub() f.Close())
-        WaitClosed(Of Movies.frmSearch)()
+        CloseForm(f)
     End Sub
 
     <Fact>
@@ -77,8 +76,7 @@ Public Class IMDbTests
                Click(f.picIMDB)
            End Sub)
         Assert.Equal({Site & "Title?0234215", Site & "Trailers?0234215"}, Opened())
-        Ui(Sub() f.Close())
-        WaitClosed(Of Movies.frmSearch)()
+        CloseForm(f)
     End Sub
 
     <Fact>

@@ -102,8 +102,7 @@ Public Class PrintTests
         Assert.True(Ui(Function() r.rbSecCurrentMovieList.Checked AndAlso r.pnlSorting.Enabled))
         Assert.Equal("Current Movie List (2)", Ui(Function() r.rbSecCurrentMovieList.Text))
         Assert.Equal("All Movies (2)", Ui(Function() r.rbSecAllMovies.Text))
-        Ui(Sub() r.Close())
-        WaitClosed(Of Movies.frmReports)()
+        CloseForm(r)
 
         Ui(Sub() fMain.lvMain.Items(0).Selected = True)
         r = OpenReports()
@@ -111,15 +110,13 @@ Public Class PrintTests
         Assert.False(Ui(Function() r.pnlSorting.Enabled))
         Ui(Sub() r.rbSecAllMovies.Checked = True)
         Assert.True(Ui(Function() r.pnlSorting.Enabled))
-        Ui(Sub() r.Close())
-        WaitClosed(Of Movies.frmReports)()
+        CloseForm(r)
 
         Ui(Sub() Click(fMain.cmdZ))
         r = OpenReports()
         Assert.False(Ui(Function() r.rbSecCurrentMovieList.Enabled OrElse r.rbSecCurrentRecord.Enabled))
         Assert.True(Ui(Function() r.rbSecAllMovies.Checked))
-        Ui(Sub() r.Close())
-        WaitClosed(Of Movies.frmReports)()
+        CloseForm(r)
     End Sub
 
     <Fact>

@@ -18,11 +18,6 @@ Public Class RegisterTests
         Return f
     End Function
 
-    Private Shared Sub CloseRegister(ByVal f As Movies.frmRegister)
-        Ui(Sub() f.Close())
-        WaitClosed(Of Movies.frmRegister)()
-    End Sub
-
     <Fact>
     Public Sub RegisterWantsTenNumericCharactersAndBothNames()
         Dim f As Movies.frmRegister = OpenRegister("123456789", "", "")
@@ -37,7 +32,7 @@ Public Class RegisterTests
         Ui(Sub() f.txtFirstName.Text = "Ada")
         UiBegin(Sub() Click(f.cmdRegister))
         Assert.Equal("Please enter the Last Name.", Answer())
-        CloseRegister(f)
+        CloseForm(f)
     End Sub
 
     <Fact>
@@ -48,7 +43,7 @@ Public Class RegisterTests
         Ui(Sub() f.txtKey.Text = "1234562890")
         UiBegin(Sub() Click(f.cmdRegister))
         Assert.StartsWith("Key is not valid for this version", Answer())
-        CloseRegister(f)
+        CloseForm(f)
     End Sub
 
     <Fact>

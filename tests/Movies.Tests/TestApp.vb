@@ -198,6 +198,27 @@ Friend Module TestApp
         WaitUntil(Function() Not Ui(Function() Application.OpenForms.OfType(Of T)().Any()))
     End Sub
 
+    Public Sub CloseForm(Of T As Form)(ByVal f As T)
+        Ui(Sub() f.Close())
+        WaitClosed(Of T)()
+    End Sub
+
+    ''' <summary>
+    ''' Waits until a web server answers the address.
+    ''' </summary>
+    Public Sub WaitForSite(ByVal address As String)
+        WaitUntil(Function()
+                      Try
+                          Using client As New Net.WebClient()
+                              client.DownloadString(address)
+                              Return True
+                          End Using
+                      Catch
+                          Return False
+                      End Try
+                  End Function)
+    End Sub
+
     ''' <summary>
     ''' Writes a small picture file to use as a cover.
     ''' </summary>

@@ -34,15 +34,7 @@ Public Class UpdateTests
         server = Process.Start(info)
         server.BeginErrorReadLine()
         server.BeginOutputReadLine()
-        WaitUntil(Function()
-                      Try
-                          Using client As New Net.WebClient()
-                              Return client.DownloadString(Site & "Notes.txt") = "Release notes"
-                          End Using
-                      Catch
-                          Return False
-                      End Try
-                  End Function)
+        WaitForSite(Site & "Notes.txt")
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -88,8 +80,7 @@ Public Class UpdateTests
         UiBegin(Sub() Click(search.cmdSearch))
         WaitUntil(Function() Ui(Function() search.lvMovieTitles.Items.Count = 1))
         Assert.Equal("1049413", Ui(Function() search.lvMovieTitles.Items(0).SubItems(1).Text))
-        Ui(Sub() search.Close())
-        WaitClosed(Of Movies.frmSearch)()
+        CloseForm(search)
     End Sub
 
     <Fact>
