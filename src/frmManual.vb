@@ -104,8 +104,9 @@ Public Class frmManual
         Application.DoEvents()
 
         ' Clears the target form before filling it, so fields and lists from a previously shown
-        ' movie do not merge with this one.
-        fMovies.ClearScreen(False)
+        ' movie do not merge with this one. Add also clears the shown movie's IMDb number and
+        ' MovieID; Edit keeps them for UpdateMovie.
+        fMovies.ClearScreen(Me.EditMode = EditModes.Add)
         If imgCover.Image Is Nothing Then
             fMovies.DrawBox(fMovies.imgCover, "Cover Not Available")
         Else
@@ -207,15 +208,15 @@ Public Class frmManual
         Dim bInvalid As Boolean
         sFileName.Trim()
         If sFileName.Length > 0 Then
-            bInvalid = sFileName.IndexOf("/") > 0
-            If bInvalid = False Then bInvalid = sFileName.IndexOf("\") > 0
-            If bInvalid = False Then bInvalid = sFileName.IndexOf(":") > 0
-            If bInvalid = False Then bInvalid = sFileName.IndexOf("*") > 0
-            If bInvalid = False Then bInvalid = sFileName.IndexOf("?") > 0
-            If bInvalid = False Then bInvalid = sFileName.IndexOf(Chr(34)) > 0
-            If bInvalid = False Then bInvalid = sFileName.IndexOf("<") > 0
-            If bInvalid = False Then bInvalid = sFileName.IndexOf(">") > 0
-            If bInvalid = False Then bInvalid = sFileName.IndexOf("|") > 0
+            bInvalid = sFileName.IndexOf("/") >= 0
+            If bInvalid = False Then bInvalid = sFileName.IndexOf("\") >= 0
+            If bInvalid = False Then bInvalid = sFileName.IndexOf(":") >= 0
+            If bInvalid = False Then bInvalid = sFileName.IndexOf("*") >= 0
+            If bInvalid = False Then bInvalid = sFileName.IndexOf("?") >= 0
+            If bInvalid = False Then bInvalid = sFileName.IndexOf(Chr(34)) >= 0
+            If bInvalid = False Then bInvalid = sFileName.IndexOf("<") >= 0
+            If bInvalid = False Then bInvalid = sFileName.IndexOf(">") >= 0
+            If bInvalid = False Then bInvalid = sFileName.IndexOf("|") >= 0
             Return Not bInvalid
         End If
     End Function

@@ -155,6 +155,7 @@ Public Class frmSearch
         Else
             Criteria = txtIMDBNumber.Text
         End If
+        IMDBSite = New Settings("IMDb.xml").IMDbAddress
 
         If lvMovieTitles.SelectedItems.Count = 1 Then
             Dim strURL As String
@@ -293,8 +294,8 @@ Public Class frmSearch
 
 #End Region
     ''' <summary>
-    ''' Only a search sets this. View and the trailer link build addresses from whatever value it
-    ''' holds.
+    ''' Search and View read this from IMDb.xml. The trailer link builds its address from whatever
+    ''' value it holds.
     ''' </summary>
     Dim IMDBSite As String
 End Class

@@ -37,6 +37,6 @@ Public Class frmSplash
     End Sub
 
     Private Sub lnkTormeVel_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkTormeVel.LinkClicked
-        System.Diagnostics.Process.Start("http://www.bluefield-software.example")
+        OpenBrowser("http://www.bluefield-software.example")
     End Sub
 End Class

@@ -15,16 +15,23 @@ Public Class CatalogueTests
 
     <Fact>
     Public Sub ManualAddSavesTheMovieWithCastGenresWritersAndCover()
+        ' A movie with an IMDb number is shown first; the hand-added ones must not take it.
+        Ui(Sub()
+               DB.ExNonQuery("INSERT INTO Movies (IMDbNumber, Title, DirectedBy, Plot, [Year], MovieLanguage, Runtime, Cover, Rating, Country, Color) Values ('0133093', 'The Matrix', '', '', '1999', '', '', '', '', '', '')")
+               fMain.LoadMovieList()
+               fMain.lvMain.Items(0).Selected = True
+           End Sub)
         AddTwo()
         Dim id As Object = Scalar("SELECT MovieID FROM Movies WHERE Title = 'Alien'")
+        Assert.Equal(0L, Scalar("SELECT Count(*) FROM Movies WHERE IMDbNumber <> '' AND Title <> 'The Matrix'"))
         Assert.Equal("Ridley Scott", Scalar("SELECT DirectedBy FROM Movies WHERE MovieID = " & id))
         Assert.Equal("Alien.jpg", Scalar("SELECT Cover FROM Movies WHERE MovieID = " & id))
         Assert.True(File.Exists(Path.Combine(Folder, "Covers", "Alien.jpg")))
         Assert.Equal("Tom Skerritt", Scalar("SELECT Actor FROM MovieCast WHERE Sequence = 2 AND MovieID = " & id))
         Assert.Equal(2L, Scalar("SELECT Count(*) FROM Writers WHERE MovieID = " & id))
         Assert.Equal("Horror", Scalar("SELECT Genre FROM Genre WHERE MovieID = " & id))
-        Assert.Equal({"Alien", "Casablanca"}, ListTitles())
-        Assert.Equal("Trial Version (2 of 50 entries)", Ui(Function() fMovies.Text))
+        Assert.Equal({"Alien", "Casablanca", "The Matrix"}, ListTitles())
+        Assert.Equal("Trial Version (3 of 50 entries)", Ui(Function() fMovies.Text))
     End Sub
 
     <Fact>
@@ -50,6 +57,9 @@ Public Class CatalogueTests
         UiBegin(Sub() Click(m.cmdOK))
         Assert.Equal("Cover File Name is not valid.", Answer())
         Assert.Equal(2, Ui(Function() m.ManualTabs.SelectedIndex))
+        Ui(Sub() m.txtCoverFileName.Text = "?third")
+        UiBegin(Sub() Click(m.cmdOK))
+        Assert.Equal("Cover File Name is not valid.", Answer())
         CloseForm(m)
         Assert.Equal(0L, Scalar("SELECT Count(*) FROM Movies"))
     End Sub
@@ -122,7 +132,10 @@ Public Class CatalogueTests
     <Fact>
     Public Sub EditLoadsTheShownMovieAndReplacesItsRows()
         AddTwo()
-        Ui(Sub() fMain.lvMain.Items(0).Selected = True)
+        Ui(Sub()
+               DB.ExNonQuery("UPDATE Movies SET IMDbNumber = '0078748' WHERE Title = 'Alien'")
+               fMain.lvMain.Items(0).Selected = True
+           End Sub)
         UiBegin(Sub() Click(fMain.cmdEdit))
         Dim m As Movies.frmManual = WaitForForm(Of Movies.frmManual)()
         Assert.Equal("Alien", Ui(Function() m.txtTitle.Text))
@@ -138,7 +151,7 @@ Public Class CatalogueTests
         UiBegin(Sub() Click(m.cmdOK))
         WaitClosed(Of Movies.frmManual)()
         Dim id As Object = Scalar("SELECT MovieID FROM Movies WHERE Title = 'Alien (Director''s Cut)'")
-        Assert.NotNull(id)
+        Assert.Equal("0078748", Scalar("SELECT IMDbNumber FROM Movies WHERE MovieID = " & id))
         Assert.Equal(1L, Scalar("SELECT Count(*) FROM Writers WHERE MovieID = " & id))
         Assert.Equal(2L, Scalar("SELECT Count(*) FROM Genre WHERE MovieID = " & id))
         Assert.Equal(2L, Scalar("SELECT Count(*) FROM MovieCast WHERE MovieID = " & id))

@@ -47,8 +47,8 @@ Public Class IMDbTests
         Return Ui(Function() f.lvMovieTitles.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text & "|" & i.SubItems(1).Text).ToArray())
     End Function
 
-    Private Function Opened() As String()
-        WaitUntil(Function() File.Exists(openedFile) AndAlso File.ReadAllLines(openedFile).Length >= 2)
+    Private Function Opened(ByVal count As Integer) As String()
+        WaitUntil(Function() File.Exists(openedFile) AndAlso File.ReadAllLines(openedFile).Length >= count)
         Return File.ReadAllLines(openedFile).OrderBy(Function(l) l).ToArray()
     End Function
 
@@ -69,13 +69,18 @@ Public Class IMDbTests
         Ui(Sub() f.txtTitle.Text = "")
         UiBegin(Sub() Click(f.cmdView))
         Assert.Equal("No View criteria entered or selected.", Answer())
+        ' View before any search still takes the site from IMDb.xml.
+        Ui(Sub()
+               f.txtTitle.Text = "matrix"
+               Click(f.cmdView)
+           End Sub)
         Search(f, "matrix", "")
         Ui(Sub()
                f.lvMovieTitles.Items(1).Selected = True
                Click(f.cmdView)
                Click(f.picIMDB)
            End Sub)
-        Assert.Equal({Site & "Title?0234215", Site & "Trailers?0234215"}, Opened())
+        Assert.Equal({Site & "Find?matrix", Site & "Title?0234215", Site & "Trailers?0234215"}, Opened(3))
         CloseForm(f)
     End Sub
 
@@ -103,6 +108,18 @@ Public Class IMDbTests
                Click(fMain.cmdView)
                Click(fMain.cmdTrailer)
            End Sub)
-        Assert.Equal({Site & "Title?0078748", Site & "Trailers?0078748"}, Opened())
+        Assert.Equal({Site & "Title?0078748", Site & "Trailers?0078748"}, Opened(2))
+    End Sub
+
+    <Fact>
+    Public Sub AboutLinkAndBuyNowOpenTheirPagesAndTheProgramStaysOpen()
+        UiBegin(Sub() fMain.mnuAbout.PerformClick())
+        Dim s As Movies.frmSplash = WaitForForm(Of Movies.frmSplash)()
+        Ui(Sub() CallPrivate(s.lnkTormeVel, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(s.lnkTormeVel.Links(0))))
+        Assert.True(Ui(Function() s.Visible AndAlso fMain.Visible))
+        Ui(Sub() Click(s.cmdClose))
+        WaitClosed(Of Movies.frmSplash)()
+        Ui(Sub() fMain.mnuBuyNow.PerformClick())
+        Assert.Equal({"http://www.bluefield-software.example", "http://www.vendor.example/BuyNow.aspx"}, Opened(2))
     End Sub
 End Class
