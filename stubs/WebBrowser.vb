@@ -170,7 +170,8 @@ End Namespace
 Namespace AxInetCtlsObjects
 
     ''' <summary>
-    ''' The Internet Transfer control on frmMovies: placed on the form, never called.
+    ''' The Internet Transfer control on frmMovies: placed on the form, never called, and like
+    ''' the control it stands in for, invisible at run time.
     ''' </summary>
     Public Class AxInet
         Inherits Control
@@ -182,6 +183,7 @@ Namespace AxInetCtlsObjects
         End Sub
 
         Public Sub EndInit() Implements ISupportInitialize.EndInit
+            Me.Visible = False
         End Sub
     End Class
 
