@@ -16,21 +16,21 @@ Public Class CatalogueTests
     <Fact>
     Public Sub ManualAddSavesTheMovieWithCastGenresWritersAndCover()
         ' A movie with an IMDb number is shown first; the hand-added ones must not take it.
+        InsertMovies(1)
         Ui(Sub()
-               DB.ExNonQuery("INSERT INTO Movies (IMDbNumber, Title, DirectedBy, Plot, [Year], MovieLanguage, Runtime, Cover, Rating, Country, Color) Values ('0133093', 'The Matrix', '', '', '1999', '', '', '', '', '', '')")
-               fMain.LoadMovieList()
+               DB.ExNonQuery("UPDATE Movies SET IMDbNumber = '0133093'")
                fMain.lvMain.Items(0).Selected = True
            End Sub)
         AddTwo()
         Dim id As Object = Scalar("SELECT MovieID FROM Movies WHERE Title = 'Alien'")
-        Assert.Equal(0L, Scalar("SELECT Count(*) FROM Movies WHERE IMDbNumber <> '' AND Title <> 'The Matrix'"))
+        Assert.Equal(0L, Scalar("SELECT Count(*) FROM Movies WHERE IMDbNumber <> '' AND Title <> 'Movie 01'"))
         Assert.Equal("Ridley Scott", Scalar("SELECT DirectedBy FROM Movies WHERE MovieID = " & id))
         Assert.Equal("Alien.jpg", Scalar("SELECT Cover FROM Movies WHERE MovieID = " & id))
         Assert.True(File.Exists(Path.Combine(Folder, "Covers", "Alien.jpg")))
         Assert.Equal("Tom Skerritt", Scalar("SELECT Actor FROM MovieCast WHERE Sequence = 2 AND MovieID = " & id))
         Assert.Equal(2L, Scalar("SELECT Count(*) FROM Writers WHERE MovieID = " & id))
         Assert.Equal("Horror", Scalar("SELECT Genre FROM Genre WHERE MovieID = " & id))
-        Assert.Equal({"Alien", "Casablanca", "The Matrix"}, ListTitles())
+        Assert.Equal({"Alien", "Casablanca", "Movie 01"}, ListTitles())
         Assert.Equal("Trial Version (3 of 50 entries)", Ui(Function() fMovies.Text))
     End Sub
 
