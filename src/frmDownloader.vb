@@ -4,7 +4,7 @@ Imports System.Net
 Public Class frmDownloader
     Public DownloadURL As String = ""
     Private UpdateDatFile As String = "UpdateVersion.xml"
-    Private bRenameUntilDownloaded As Boolean = True
+    Private bRenameUntilDownloaded As Boolean = False
 
     Public Function DownloadFile(ByVal sURL As String, ByVal pProgress As ProgressBar, ByVal Filename As String, ByVal Prefix As String, ByVal Rename As Boolean) As Boolean
         Dim bytBuffer(999) As Byte
@@ -13,6 +13,8 @@ Public Class frmDownloader
         Dim FinalString As String
 
         Try
+            ' The files are written to, renamed in and read from the program's folder.
+            SetAppPath()
             pProgress.Value = 0
 
             'Creates the web request. 
@@ -32,8 +34,8 @@ Public Class frmDownloader
             Dim fsNewFile As New FileStream(FinalString, FileMode.Create)
             Dim filestream As Stream = hwrDownloader.GetResponse.GetResponseStream
 
-            'Sets the maximum value of the progress bar.
-            pProgress.Maximum = webRequest.ContentLength
+            'Sets the maximum value of the progress bar; a server may not give the length (-1).
+            pProgress.Maximum = Math.Max(webRequest.ContentLength, 0)
 
             'Reads from the web.
             Do While bytesRead <> 0
@@ -89,6 +91,7 @@ Public Class frmDownloader
         Dim iOldVersion As Integer
         Dim i As Integer
         Dim bUptodate As Boolean
+        Dim bAllDownloaded As Boolean = True
         i = 1
         Try
             cmdStart.Enabled = False
@@ -114,26 +117,30 @@ Public Class frmDownloader
                     If iNewVersion - iOldVersion > 1 Then
                         While NewVer.Find("UPDATELIST", "FILE-UPDATESCRIPT" & i) > ""
                             StatusLabel.Text = "Downloading  " & GetFilename(NewVer.Find("UPDATELIST", "FILE-UPDATESCRIPT" & i)) & " ..."
-                            DownloadFile(DownloadURL, pbrPercent, NewVer.Find("UPDATELIST", "FILE-UPDATESCRIPT" & i), "", bRenameUntilDownloaded)
+                            If Not DownloadFile(DownloadURL, pbrPercent, NewVer.Find("UPDATELIST", "FILE-UPDATESCRIPT" & i), "", bRenameUntilDownloaded) Then bAllDownloaded = False
                             i = i + 1
                         End While
                     Else
                         While NewVer.Find("UPDATELIST", "FILESCRIPT" & i) > ""
                             StatusLabel.Text = "Downloading  " & GetFilename(NewVer.Find("UPDATELIST", "FILESCRIPT" & i)) & " ..."
-                            DownloadFile(DownloadURL, pbrPercent, NewVer.Find("UPDATELIST", "FILESCRIPT" & i), "", bRenameUntilDownloaded)
+                            If Not DownloadFile(DownloadURL, pbrPercent, NewVer.Find("UPDATELIST", "FILESCRIPT" & i), "", bRenameUntilDownloaded) Then bAllDownloaded = False
                             i = i + 1
                         End While
                     End If
                     pbrPercent.Value = 0
                     OldVer.Addvalue("Versionlist", "VersionScript", NewVer.Find("Versionlist", "VersionScript"))
                     OldVer.Addvalue("Versionlist", "Last Script Update", Date.Now)
-                    OldVer.SaveToFile("Version.dat")
+                    ' The new version is kept only when every listed file came, so a later check
+                    ' fetches the missing ones again.
+                    If bAllDownloaded Then OldVer.SaveToFile("Version.dat")
                 End If
-                StatusLabel.Text = IIf(i > 1, "All files successfully downloaded.", "All files are up to date.")
+                StatusLabel.Text = IIf(Not bAllDownloaded, "Not all files were downloaded.", IIf(i > 1, "All files successfully downloaded.", "All files are up to date."))
                 filesizeLabel.Text = ""
                 pbrPercent.Value = 0
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "Download", MessageBoxButtons.OK, MessageBoxIcon.Stop)
+            cmdStart.Enabled = True
         End Try
     End Sub
 

@@ -77,7 +77,7 @@ Friend Class frmMovies
     ''' </summary>
     Private _ImageName As String
     ''' <summary>
-    ''' Only Parse fills these two collections, and ClearScreen empties them. SaveMovie and
+    ''' Parse and LoadMovie fill these two collections, and ClearScreen empties them. SaveMovie and
     ''' UpdateMovie write Genre and Writers rows from them alone.
     ''' </summary>
     Public GenreCollection As New GenreCollection()
@@ -247,6 +247,8 @@ Friend Class frmMovies
                     ' The image is read back from disk, so the download must finish before this
                     ' line.
                     Me.imgCover.Image = ResizeImage(True, Me.imgCover.Size, GetAppPath() & "\Covers\" & Me.ImageName, Nothing)
+                    ' A failed download leaves no file, so no cover name is kept.
+                    If Me.imgCover.Image Is Nothing Then Me.ImageName = String.Empty
                 End If
             Else
                 imgCover.Image = Nothing
@@ -295,7 +297,7 @@ Friend Class frmMovies
             ' Save the image to disk.
             Dim fs As New FileStream( _
                 sDestination, _
-                FileMode.OpenOrCreate, _
+                FileMode.Create, _
                 FileAccess.Write)
             ' Only the bytes actually received are written, not the whole buffer.
             fs.Write(BytesBuffer, 0, BytesReceived)
@@ -429,7 +431,9 @@ Friend Class frmMovies
                     ' Cover
                     If .IsDBNull(7) Then
                         Me.imgCover.Image = Nothing
+                        Me.ImageName = String.Empty
                     Else
+                        Me.ImageName = DB.SQLSafe(.GetString(7), False)
                         ImageFile = GetAppPath() & "\Covers\" & DB.SQLSafe(.GetString(7), False)
                         If System.IO.File.Exists(ImageFile) Then
                             Me.imgCover.Image = ResizeImage(True, Me.imgCover.Size, ImageFile, Nothing)
@@ -497,6 +501,7 @@ Friend Class frmMovies
                         Me.txtWriter.Text = Me.txtWriter.Text & "; "
                     End If
                     Me.txtWriter.Text = Me.txtWriter.Text & DB.SQLSafe(.GetString(0), False)
+                    WriterCollection.Add(New clsWriter(DB.SQLSafe(.GetString(0), False)))
                 Loop
                 .Close()
             End With
@@ -506,6 +511,7 @@ Friend Class frmMovies
                         Me.txtGenre.Text = Me.txtGenre.Text & "; "
                     End If
                     Me.txtGenre.Text = Me.txtGenre.Text & DB.SQLSafe(.GetString(0), False)
+                    GenreCollection.Add(New clsGenre(DB.SQLSafe(.GetString(0), False)))
                 Loop
                 .Close()
             End With

@@ -75,7 +75,7 @@ Public Class frmSearch
             cmdStop.Enabled = True
             Dim objSettings As New Settings("IMDb.xml")
             IMDBSite = objSettings.IMDbAddress
-            Response = GetPage(IMDBSite & "Find?" & Criteria)
+            Response = GetPage(IMDBSite & "Find?" & Uri.EscapeDataString(Criteria))
 
             If Response = "Stopped..." Then
                 lblStatus.Text = "Stopped..."
@@ -165,7 +165,7 @@ Public Class frmSearch
         Else
             ' A one-character entry is rejected here, even though Search accepts it.
             If Criteria.Length > 1 Then
-                OpenBrowser(IMDBSite & "Find?" & Criteria)
+                OpenBrowser(IMDBSite & "Find?" & Uri.EscapeDataString(Criteria))
             Else
                 MessageBox.Show("No View criteria entered or selected.", "No Selection", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
@@ -204,7 +204,8 @@ Public Class frmSearch
                 Next x
             End If
 
-        Catch
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "Web Site", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         ' The form closes even when an error ended the loop early. Titles saved before the error
         ' remain saved.

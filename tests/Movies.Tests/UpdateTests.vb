@@ -47,12 +47,20 @@ Public Class UpdateTests
     End Sub
 
     ''' <summary>
-    ''' Opens Check for Updates, clicks Start and returns the status it ends with.
+    ''' Opens Check for Updates and clicks Start.
     ''' </summary>
-    Private Shared Function CheckForUpdates() As String
+    Private Shared Function StartCheck() As Movies.frmDownloader
         UiBegin(Sub() fMain.mnuCheckUpdates.PerformClick())
         Dim f As Movies.frmDownloader = WaitForForm(Of Movies.frmDownloader)()
         UiBegin(Sub() Click(f.cmdStart))
+        Return f
+    End Function
+
+    ''' <summary>
+    ''' Opens Check for Updates, clicks Start and returns the status it ends with.
+    ''' </summary>
+    Private Shared Function CheckForUpdates() As String
+        Dim f As Movies.frmDownloader = StartCheck()
         WaitUntil(Function() Ui(Function() f.StatusLabel.Text.StartsWith("All files")))
         Dim status As String = Ui(Function() f.StatusLabel.Text)
         Ui(Sub() Click(f.cmdClose))
@@ -98,6 +106,74 @@ Public Class UpdateTests
         Assert.Equal("All files are up to date.", CheckForUpdates())
         Assert.False(File.Exists(Path.Combine(Folder, "Notes.txt")))
         Assert.Equal("1.0", InstalledVersion())
+    End Sub
+
+    <Fact>
+    Public Sub FailuresAreToldAndTheVersionIsKeptForTheNextCheck()
+        File.WriteAllText(Path.Combine(Folder, "Version.dat"), "[Versionlist]" & vbCrLf & "VersionScript=1.0 beta" & vbCrLf)
+        Serve("1.1")
+        Dim f As Movies.frmDownloader = StartCheck()
+        Assert.Contains("Integer", Answer())
+        WaitUntil(Function() Ui(Function() f.cmdStart.Enabled))
+        File.WriteAllText(Path.Combine(Folder, "Version.dat"), "[Versionlist]" & vbCrLf & "VersionScript=1.0" & vbCrLf)
+        File.WriteAllText(Path.Combine(served, "UpdateVersion.xml"), "[Versionlist]" & vbCrLf & "VersionScript=1.1" & vbCrLf & "[UPDATELIST]" & vbCrLf & "FILESCRIPT1=Notes.txt" & vbCrLf & "FILESCRIPT2=Missing.txt" & vbCrLf)
+        UiBegin(Sub() Click(f.cmdStart))
+        Assert.Contains("404", Answer())
+        WaitUntil(Function() Ui(Function() f.StatusLabel.Text) = "Not all files were downloaded.")
+        Assert.Equal("Release notes", File.ReadAllText(Path.Combine(Folder, "Notes.txt")))
+        Assert.Equal("1.0", InstalledVersion())
+        CloseForm(f)
+    End Sub
+
+    <Fact>
+    Public Sub VersionFileThatCannotBeWrittenIsAnError()
+        Assert.ThrowsAny(Of Exception)(Sub() Call New Movies.INIFile.INIFileClass().SaveToFile(Path.Combine(Folder, "missing", "Version.dat")))
+    End Sub
+
+    <Fact>
+    Public Sub UpdateLandsInTheProgramFolderWhenTheWorkingFolderIsAnother()
+        Dim other As String = Path.Combine(Folder, "elsewhere")
+        Directory.CreateDirectory(other)
+        File.Copy(Path.Combine(Folder, "DownloadSettings.xml"), Path.Combine(other, "DownloadSettings.xml"), True)
+        Serve("1.1")
+        Directory.SetCurrentDirectory(other)
+        Try
+            Assert.Equal("All files successfully downloaded.", CheckForUpdates())
+        Finally
+            Directory.SetCurrentDirectory(Folder)
+        End Try
+        Assert.Equal("Release notes", File.ReadAllText(Path.Combine(Folder, "Notes.txt")))
+        Assert.Equal("1.1", InstalledVersion())
+    End Sub
+
+    <Fact>
+    Public Sub ServerThatGivesNoLengthStillServesTheUpdate()
+        Dim listener As New Net.HttpListener()
+        listener.Prefixes.Add("http://127.0.0.1:18083/")
+        listener.Start()
+        Dim serving As New Threading.Thread(Sub()
+                                                Try
+                                                    Do
+                                                        Dim ctx As Net.HttpListenerContext = listener.GetContext()
+                                                        Dim bytes As Byte() = File.ReadAllBytes(Path.Combine(served, ctx.Request.Url.AbsolutePath.TrimStart("/"c)))
+                                                        ctx.Response.SendChunked = True
+                                                        ctx.Response.OutputStream.Write(bytes, 0, bytes.Length)
+                                                        ctx.Response.Close()
+                                                    Loop
+                                                Catch
+                                                End Try
+                                            End Sub)
+        serving.IsBackground = True
+        serving.Start()
+        Dim s As New Movies.Settings("DownloadSettings.xml")
+        s.IP = "http://127.0.0.1:18083/"
+        Serve("1.1")
+        Try
+            Assert.Equal("All files successfully downloaded.", CheckForUpdates())
+        Finally
+            listener.Close()
+        End Try
+        Assert.Equal("Release notes", File.ReadAllText(Path.Combine(Folder, "Notes.txt")))
     End Sub
 
     <Fact>
