@@ -185,6 +185,7 @@ Module [Global]
 
         'draw the new image according to the details set
         grp.DrawImage(imgDestination, 0, 0, bmpNew.Width, bmpNew.Height)
+        grp.Dispose()
         imgDestination.Dispose()
 
         'return the resized image
@@ -199,7 +200,7 @@ Module [Global]
                 .ConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & GetAppPath() & "\MovieMania.mmd"
                 OpenDatabase = .OpenDBConnection
             End With
-            Return True
+            Return OpenDatabase
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Open Database", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False

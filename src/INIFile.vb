@@ -127,7 +127,8 @@ Module INIFile
                     End If
                 Next
             Catch ex As Exception
-
+                ' The caller learns that the file was not written.
+                Throw
             Finally
                 If Not (Sec Is Nothing) Then Sec.Close()
             End Try

@@ -22,6 +22,7 @@ Public Class Settings
     Private Const AppName As String = "Settings" 'Used only when the class inits with XML Filename
     Private m_sXMLFileName As String
     Private m_xmlDocument As XmlDocument
+    Private m_bUnreadable As Boolean = False 'The file is there but could not be loaded, so it is never saved over
     Private Const NOTFOUND As String = "<<nothing>>"
 
     ''' <summary>
@@ -45,7 +46,7 @@ Public Class Settings
     ''' <param name="SettingsFile">This file, located in the dir as the exe file is used to store and retrieve settings values.</param>
     Public Sub New(ByVal AppName As String, ByVal SettingsFile As String)
         'Used when you have a special need for saving settings
-        If SettingsFile.IndexOf("\") > 0 Then
+        If SettingsFile.IndexOf("\") >= 0 Or SettingsFile.IndexOf("/") >= 0 Then
             XMLFileName = SettingsFile
         Else
             XMLFileName = CurrentDirectory & "\" & SettingsFile
@@ -209,7 +210,7 @@ Public Class Settings
         ''' Saves or retrieves patDirectedBy setting
         ''' </summary>
         Get
-            Return Trim(GetSettingStr(AppName, "patDirectedBy", "EventLog"))
+            Return Trim(GetSettingStr(AppName, "patDirectedBy", String.Empty))
         End Get
 
         Set(ByVal Value As String)
@@ -581,8 +582,9 @@ Public Class Settings
         ''' <summary>
         ''' Loads the XML file if it exists
         ''' </summary>
+        Dim tr As XmlTextReader = Nothing
         Try
-            Dim tr As New XmlTextReader(XMLFileName)
+            tr = New XmlTextReader(XMLFileName)
             m_xmlDocument = New XmlDocument
             m_xmlDocument.Load(tr)
             tr.Close()
@@ -590,6 +592,9 @@ Public Class Settings
             tr = Nothing
 
         Catch ex As Exception
+            If Not tr Is Nothing Then tr.Close()
+            m_bUnreadable = IO.File.Exists(XMLFileName)
+            If m_bUnreadable Then MessageBox.Show(XMLFileName & vbCrLf & ex.Message, "Settings", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -649,7 +654,7 @@ Public Class Settings
         End If
 
         Try
-            m_xmlDocument.Save(XMLFileName)
+            If Not m_bUnreadable Then m_xmlDocument.Save(XMLFileName)
         Catch ex As Exception
         End Try
 

@@ -509,9 +509,9 @@ Public Class frmMain
             While dsGroup.Read
                 N = N + 1
 
-                ' An empty group value is shown as "(Unknown)". BeforeExpand maps that text back
+                ' An empty or null group value is shown as "(Unknown)". BeforeExpand maps that text back
                 ' to an empty string. N becomes the node ID.
-                objNode = New clsTreeNode(CStr(IIf(dsGroup.GetString(0) = String.Empty, "(Unknown)", dsGroup.GetString(0))), N, sGroup)
+                objNode = New clsTreeNode(CStr(IIf(dsGroup.GetValue(0).ToString() = String.Empty, "(Unknown)", dsGroup.GetValue(0).ToString())), N, sGroup)
                 objNode.ImageIndex = 0
                 objNode.SelectedImageIndex = 1
                 tvMain.Nodes.Add(objNode)
@@ -537,6 +537,8 @@ Public Class frmMain
             End With
 
         Catch ex As Exception
+            If dsGroup IsNot Nothing Then dsGroup.Close()
+            tvMain.EndUpdate()
             MessageBox.Show(ex.Message, "Load Group", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
@@ -589,6 +591,7 @@ Public Class frmMain
             sbMain.Panels(1).Text = "  Group List (" & sMovieGroup & "): " & CStr(ListCount)
 
         Catch ex As Exception
+            If dsGroup IsNot Nothing Then dsGroup.Close()
             MessageBox.Show(ex.Message, "Get Movies", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 

@@ -15,7 +15,8 @@ Public Class frmManual
     End Sub
 
     Private Sub cmdBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBrowse.Click
-        ofdOpen.ShowDialog()
+        ' Cancel leaves the cover as it was, even when a file was picked before.
+        If ofdOpen.ShowDialog() <> DialogResult.OK Then Exit Sub
         Try
             ' FileName stays empty until a file has been picked, so an empty value means nothing
             ' to load.
@@ -76,6 +77,8 @@ Public Class frmManual
                 image.Save(fs, ici, eps)
             End Using
         Catch
+            ' SavePicture reports the failure.
+            Throw
         End Try
     End Sub
 
@@ -206,7 +209,7 @@ Public Class frmManual
     ''' </summary>
     Public Function ValidFileName(ByVal sFileName As String) As Boolean
         Dim bInvalid As Boolean
-        sFileName.Trim()
+        sFileName = sFileName.Trim()
         If sFileName.Length > 0 Then
             bInvalid = sFileName.IndexOf("/") >= 0
             If bInvalid = False Then bInvalid = sFileName.IndexOf("\") >= 0

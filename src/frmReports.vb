@@ -325,6 +325,7 @@ Public Class frmReports
 
                 If Not imgCover Is Nothing Then
                     e.Graphics.DrawImage(imgCover, New Point(lMarginLeft, yStart))
+                    imgCover.Dispose()
                 End If
 
                 ' Cast in Sequence order, shown in a table beside the cover, which starts 200
@@ -378,7 +379,7 @@ Public Class frmReports
         ' With no movies the rest of the setup is skipped.
         If fMain.TotalMovies = 0 Then
             MessageBox.Show("There Are No Movies to Print.", "Empty", MessageBoxButtons.OK, MessageBoxIcon.Information)
-            Me.cmdPrintPreview.Enabled = True
+            Me.cmdPrintPreview.Enabled = False
             Me.cmdPrintDialog.Enabled = False
             Exit Sub
         End If

@@ -42,6 +42,40 @@ Public Class DataLayerTests
     End Sub
 
     <Fact>
+    Public Sub FileThatIsNoDatabaseDoesNotOpen()
+        Dim db As String = Path.Combine(Folder, "MovieMania.mmd")
+        Dim opened As Object = Nothing
+        Ui(Sub() AccessDB.mConnection.Close())
+        File.Copy(db, db & ".keep", True)
+        File.WriteAllText(db, "This is not a database file, only some text in its place.")
+        Try
+            UiBegin(Sub() opened = OpenDatabase())
+            Assert.Contains("not a database", Answer())
+            WaitUntil(Function() opened IsNot Nothing)
+            Assert.False(CBool(opened))
+        Finally
+            File.Copy(db & ".keep", db, True)
+            File.Delete(db & ".keep")
+            Ui(Sub() OpenDatabase())
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub UnreadableSettingsFileIsToldAndNotSavedOver()
+        Dim broken As String = "<ApplicationSettings><Section Name=""Settings""><Key Name=""IP"""
+        File.WriteAllText(Path.Combine(Folder, "Broken.xml"), broken)
+        Dim saved As Boolean = False
+        UiBegin(Sub()
+                    Dim s As New Movies.Settings("Broken.xml")
+                    s.IP = "http://127.0.0.1:18082/"
+                    saved = True
+                End Sub)
+        Assert.Contains("Broken.xml", Answer())
+        WaitUntil(Function() saved)
+        Assert.Equal(broken, File.ReadAllText(Path.Combine(Folder, "Broken.xml")))
+    End Sub
+
+    <Fact>
     Public Sub FailingQueryIsShownNotThrown()
         Dim reader As Object = "not run"
         UiBegin(Sub() reader = DB.DReader("SELECT Title FROM Nowhere"))

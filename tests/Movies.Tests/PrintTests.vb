@@ -89,9 +89,8 @@ Public Class PrintTests
     Public Sub WithNoMoviesThereIsNothingToPrint()
         Dim r As Movies.frmReports = OpenReports()
         Assert.Equal("There Are No Movies to Print.", Answer())
-        UiBegin(Sub() Click(r.cmdPrintPreview))
-        Assert.Equal("No Movies to Print.", Answer())
-        WaitClosed(Of Movies.frmReports)()
+        Assert.False(Ui(Function() r.cmdPrintPreview.Enabled OrElse r.cmdPrintDialog.Enabled))
+        CloseForm(r)
     End Sub
 
     <Fact>
