@@ -678,6 +678,8 @@ Friend Class frmMovies
             drawFormat.Alignment = StringAlignment.Center
             drawFormat.LineAlignment = StringAlignment.Center
             .DrawString(PicText, drawFont, New System.Drawing.SolidBrush(Color.DarkBlue), drawRect, drawFormat)
+            drawFont.Dispose()
+            drawFormat.Dispose()
             ' The bitmap stays as the box image. Only the Graphics is disposed.
             PicBox.Image = BM
             .Dispose()

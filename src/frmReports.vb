@@ -367,6 +367,9 @@ Public Class frmReports
                 End If
             End If
         End If
+        PrintFont.Dispose()
+        BoldFont.Dispose()
+        fmt.Dispose()
     End Sub
 
     Private Sub cmdClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdClose.Click
