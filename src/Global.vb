@@ -63,11 +63,11 @@ Module [Global]
             fSplash.Status = "Loading Movie Mania..."
             Application.Run(fMain)
 
-            Dim sTemp As String = GetAppPath()
-            If File.Exists(sTemp & "\MovieManiaBackup.mmd") Then
-                File.Delete(sTemp & "\MovieManiaBackup.mmd")
+            Dim sAppPath As String = GetAppPath()
+            If File.Exists(sAppPath & "\MovieManiaBackup.mmd") Then
+                File.Delete(sAppPath & "\MovieManiaBackup.mmd")
             End If
-            File.Copy(sTemp & "\MovieMania.mmd", sTemp & "\MovieManiaBackup.mmd")
+            File.Copy(sAppPath & "\MovieMania.mmd", sAppPath & "\MovieManiaBackup.mmd")
 
         Else
             fSplash.Close()
@@ -99,10 +99,10 @@ Module [Global]
 
         Dim width As Integer = 0, height As Integer = 0
         Dim bmpNew As Bitmap
-        Dim intOldWidth As Integer = zSize.Width
-        Dim intOldHeight As Integer = zSize.Height
+        Dim intNewWidth As Integer = zSize.Width
+        Dim intNewHeight As Integer = zSize.Height
         Dim grp As Graphics
-        Dim imgDestination As Image
+        Dim imgSource As Image
 
         If FilePath = "" And PicBox Is Nothing Then
             ResizeImage = Nothing
@@ -115,48 +115,48 @@ Module [Global]
                 Exit Function
             End If
 
-            imgDestination = Image.FromStream(New MemoryStream(File.ReadAllBytes(FilePath)))
+            imgSource = Image.FromStream(New MemoryStream(File.ReadAllBytes(FilePath)))
         Else
-            imgDestination = New Bitmap(PicBox.Image)
+            imgSource = New Bitmap(PicBox.Image)
         End If
 
         'Get the image's original width and height
-        Dim intOldImageWidth As Integer = imgDestination.Width
-        Dim intOldImageHeight As Integer = imgDestination.Height
+        Dim intOldImageWidth As Integer = imgSource.Width
+        Dim intOldImageHeight As Integer = imgSource.Height
 
         If bKeepAspectRatio Then
 
-            If intOldWidth = 0 And Not (intOldHeight = 0) Then
+            If intNewWidth = 0 And Not (intNewHeight = 0) Then
 
                 'user wants to change the size using height only
-                height = intOldHeight
-                width = CType(intOldHeight / intOldImageHeight * intOldImageWidth, Integer)
+                height = intNewHeight
+                width = CType(intNewHeight / intOldImageHeight * intOldImageWidth, Integer)
 
             End If
-            If Not (intOldWidth = 0) And intOldHeight = 0 Then
+            If Not (intNewWidth = 0) And intNewHeight = 0 Then
 
                 'user wants to change the size using width only
-                width = intOldWidth
-                height = CType(intOldWidth / intOldImageWidth * intOldImageHeight, Integer)
+                width = intNewWidth
+                height = CType(intNewWidth / intOldImageWidth * intOldImageHeight, Integer)
 
             End If
-            If Not (intOldWidth = 0) And Not (intOldHeight = 0) Then
+            If Not (intNewWidth = 0) And Not (intNewHeight = 0) Then
 
                 'user wants to change the height AND the width
                 'so check the width and height ratio to find how we should resize
-                If (CType(intOldImageWidth, Double) / CType(intOldImageHeight, Double)) > (CType(intOldWidth, Double) / CType(intOldHeight, Double)) Then
+                If intOldImageWidth / intOldImageHeight > intNewWidth / intNewHeight Then
 
-                    width = intOldWidth
-                    height = CType(intOldImageHeight / intOldImageWidth * intOldWidth, Integer)
+                    width = intNewWidth
+                    height = CType(intOldImageHeight / intOldImageWidth * intNewWidth, Integer)
 
                 Else
 
-                    height = intOldHeight
-                    width = CType(intOldImageWidth / intOldImageHeight * intOldHeight, Integer)
+                    height = intNewHeight
+                    width = CType(intOldImageWidth / intOldImageHeight * intNewHeight, Integer)
                 End If
             End If
 
-            If intOldWidth = 0 And intOldHeight = 0 Then
+            If intNewWidth = 0 And intNewHeight = 0 Then
 
                 'no dimensions have been specified
                 height = intOldImageHeight
@@ -166,8 +166,8 @@ Module [Global]
         Else
 
             'no need to keep the aspect ratio
-            width = intOldWidth
-            height = intOldHeight
+            width = intNewWidth
+            height = intNewHeight
 
         End If
 
@@ -184,9 +184,9 @@ Module [Global]
         grp.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
 
         'draw the new image according to the details set
-        grp.DrawImage(imgDestination, 0, 0, bmpNew.Width, bmpNew.Height)
+        grp.DrawImage(imgSource, 0, 0, bmpNew.Width, bmpNew.Height)
         grp.Dispose()
-        imgDestination.Dispose()
+        imgSource.Dispose()
 
         'return the resized image
         Return bmpNew
@@ -204,7 +204,6 @@ Module [Global]
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Open Database", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return False
-        Finally
         End Try
 
     End Function
@@ -225,24 +224,24 @@ Module [Global]
 
     Private Function CompactDB() As Boolean
         Dim jroEngine As New JRO.JetEngine
-        Dim sTemp As String = GetAppPath()
+        Dim sAppPath As String = GetAppPath()
 
         fSplash.Status = "Compacting Database..."
         Try
-            If File.Exists(sTemp & "\MovieMania1.mmd") Then File.Delete(sTemp & "\MovieMania1.mmd")
+            If File.Exists(sAppPath & "\MovieMania1.mmd") Then File.Delete(sAppPath & "\MovieMania1.mmd")
 
             'compacting database Access2003
-            jroEngine.CompactDatabase("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & sTemp & "\MovieMania.mmd", "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & sTemp & "\MovieMania1.mmd" & ";Jet OLEDB:Engine Type = 5")
+            jroEngine.CompactDatabase("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & sAppPath & "\MovieMania.mmd", "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & sAppPath & "\MovieMania1.mmd" & ";Jet OLEDB:Engine Type = 5")
 
-            File.Delete(sTemp & "\MovieMania.mmd")
-            File.Move(sTemp & "\MovieMania1.mmd", sTemp & "\MovieMania.mmd")
+            File.Delete(sAppPath & "\MovieMania.mmd")
+            File.Move(sAppPath & "\MovieMania1.mmd", sAppPath & "\MovieMania.mmd")
 
             Return True
 
         Catch ex As Exception
-            If File.Exists(sTemp & "\MovieManiaBackup.mmd") Then
-                File.Delete(sTemp & "\MovieMania.mmd")
-                File.Move(sTemp & "\MovieManiaBackup.mmd", sTemp & "\MovieMania.mmd")
+            If File.Exists(sAppPath & "\MovieManiaBackup.mmd") Then
+                File.Delete(sAppPath & "\MovieMania.mmd")
+                File.Move(sAppPath & "\MovieManiaBackup.mmd", sAppPath & "\MovieMania.mmd")
             Else
                 MessageBox.Show("Database Compact failed.", "Backup", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If
@@ -253,18 +252,18 @@ Module [Global]
 
     Private Function CheckAndCreateDB() As Boolean
 
-        Dim sAppPath As String = GetAppPath() & "\MovieMania.mmd"
+        Dim sDBPath As String = GetAppPath() & "\MovieMania.mmd"
         Try
-            If Not File.Exists(sAppPath) Then
+            If Not File.Exists(sDBPath) Then
                 ' Look for backup file if main db missing...
                 Dim sBackupPath As String = GetAppPath() & "\MovieManiaBackup.mmd"
                 If File.Exists(sBackupPath) Then
-                    File.Copy(sBackupPath, sAppPath)
+                    File.Copy(sBackupPath, sDBPath)
                 Else
                     ' Both MovieMania.mmd and MovieManiaBackup.mmd are missing, create main database in Access
                     Dim Cat As ADOX.Catalog = New ADOX.Catalog
-                    Cat.Create("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & sAppPath & ";Jet OLEDB:Engine Type=5")
-                    CreateDBTables(sAppPath, Cat)
+                    Cat.Create("Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & sDBPath & ";Jet OLEDB:Engine Type=5")
+                    CreateDBTables(sDBPath, Cat)
                     Cat = Nothing
                 End If
             Else
@@ -448,10 +447,10 @@ Module [Global]
     Private Function CheckAndCreateParseScripts() As Boolean
 
         Dim s As Settings
-        Dim sAppPath As String = GetAppPath() & "\IMDb.xml"
+        Dim sSettingsPath As String = GetAppPath() & "\IMDb.xml"
 
         Try
-            If Not File.Exists(sAppPath) Then
+            If Not File.Exists(sSettingsPath) Then
                 s = New Settings("IMDb.xml")
                 With s
                     .ScriptVersion = "1.0"
@@ -483,10 +482,10 @@ Module [Global]
 
     Private Function CheckAndCreateDownloadSettings() As Boolean
         Dim s As Settings
-        Dim sAppPath As String = GetAppPath() & "\DownloadSettings.xml"
+        Dim sSettingsPath As String = GetAppPath() & "\DownloadSettings.xml"
 
         Try
-            If Not File.Exists(sAppPath) Then
+            If Not File.Exists(sSettingsPath) Then
                 s = New Settings("DownloadSettings.xml")
                 With s
                     .AppVersion = "1.0"
@@ -501,11 +500,11 @@ Module [Global]
     End Function
 
     Private Function CheckAndCreateCoversDirectory() As Boolean
-        Dim sAppPath As String = GetAppPath() & "\Covers"
+        Dim sCoversPath As String = GetAppPath() & "\Covers"
 
         Try
-            If Not Directory.Exists(sAppPath) Then
-                Directory.CreateDirectory(sAppPath)
+            If Not Directory.Exists(sCoversPath) Then
+                Directory.CreateDirectory(sCoversPath)
             End If
             Return True
         Catch ex As Exception
