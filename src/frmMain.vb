@@ -34,7 +34,7 @@ Public Class frmMain
     Protected _closeButtons As Boolean = False
     Protected _style As Crownwood.Magic.Common.VisualStyle = Crownwood.Magic.Common.VisualStyle.IDE
 
-#Region " The application entry point "
+#Region " Form Load "
 
     Private Sub frmMain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
@@ -112,7 +112,7 @@ Public Class frmMain
     End Sub
 #End Region
 
-    Private Sub cmdAddMovie_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdIMDbAdd.Click
+    Private Sub cmdIMDbAdd_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdIMDbAdd.Click
 
         [Global].fMovies.IMDbAddMovie()
     End Sub
@@ -189,11 +189,10 @@ Public Class frmMain
 
         Dim dsMovie As IDataReader
 
-        Dim dMovieList As Integer = 0
+        Dim iMovieCount As Integer = 0
         Dim sSQLWhere As String
-        Dim sSQLOrder As String
+        Dim sSQLCompare As String
         Dim lvItem As ListViewItem
-        Dim iMovieID As Integer
         ' Apostrophes are doubled because the LIKE patterns below are wrapped in single quotes, so
         ' "Schindler's" becomes "Schindler''s" and stays part of the literal. The = < >
         ' comparisons use sQuotedFilter instead, which doubles sQuote, the delimiter those clauses
@@ -208,7 +207,7 @@ Public Class frmMain
         Else
 
             sSQLWhere = String.Empty
-            sSQLOrder = String.Empty
+            sSQLCompare = String.Empty
 
             ' A filter with no field searches by Title, which is what the alphabet buttons rely
             ' on.
@@ -223,19 +222,19 @@ Public Class frmMain
                     Else
                         Select Case Qualifier
                             Case FilterType.Contains
-                                sSQLOrder = " Like '%" & sLikeFilter & "%'"
+                                sSQLCompare = " Like '%" & sLikeFilter & "%'"
                             Case FilterType.Equals
-                                sSQLOrder = " = " & sQuote & sQuotedFilter & sQuote
+                                sSQLCompare = " = " & sQuote & sQuotedFilter & sQuote
                             Case FilterType.GreaterThan
-                                sSQLOrder = " > " & sQuote & sQuotedFilter & sQuote
+                                sSQLCompare = " > " & sQuote & sQuotedFilter & sQuote
                             Case FilterType.LessThan
-                                sSQLOrder = " < " & sQuote & sQuotedFilter & sQuote
+                                sSQLCompare = " < " & sQuote & sQuotedFilter & sQuote
                             Case FilterType.StartsWith
-                                sSQLOrder = " Like '" & sLikeFilter & "%'"
+                                sSQLCompare = " Like '" & sLikeFilter & "%'"
                         End Select
                         ' sField is placed into the SQL as a column name, so only the exact
                         ' cbField texts are expected here. "Actor" becomes MovieCast.Actor.
-                        sSQLWhere = " WHERE Movies.MovieID = MovieCast.MovieID And MovieCast." & sField & sSQLOrder
+                        sSQLWhere = " WHERE Movies.MovieID = MovieCast.MovieID And MovieCast." & sField & sSQLCompare
 
                     End If
 
@@ -251,17 +250,17 @@ Public Class frmMain
                     Else
                         Select Case Qualifier
                             Case FilterType.Contains
-                                sSQLOrder = " Like '%" & sLikeFilter & "%'"
+                                sSQLCompare = " Like '%" & sLikeFilter & "%'"
                             Case FilterType.Equals
-                                sSQLOrder = " = " & sQuote & sQuotedFilter & sQuote
+                                sSQLCompare = " = " & sQuote & sQuotedFilter & sQuote
                             Case FilterType.GreaterThan
-                                sSQLOrder = " > " & sQuote & sQuotedFilter & sQuote
+                                sSQLCompare = " > " & sQuote & sQuotedFilter & sQuote
                             Case FilterType.LessThan
-                                sSQLOrder = " < " & sQuote & sQuotedFilter & sQuote
+                                sSQLCompare = " < " & sQuote & sQuotedFilter & sQuote
                             Case FilterType.StartsWith
-                                sSQLOrder = " Like '" & sLikeFilter & "%'"
+                                sSQLCompare = " Like '" & sLikeFilter & "%'"
                         End Select
-                        sSQLWhere = " WHERE Movies.MovieID = Genre.MovieID And Genre." & sField & sSQLOrder
+                        sSQLWhere = " WHERE Movies.MovieID = Genre.MovieID And Genre." & sField & sSQLCompare
                     End If
 
                     _MovieListCondition = ", Genre" & sSQLWhere
@@ -272,17 +271,17 @@ Public Class frmMain
                     Else
                         Select Case Qualifier
                             Case FilterType.Contains
-                                sSQLOrder = " Like '%" & sLikeFilter & "%'"
+                                sSQLCompare = " Like '%" & sLikeFilter & "%'"
                             Case FilterType.Equals
-                                sSQLOrder = " = " & sQuote & sQuotedFilter & sQuote
+                                sSQLCompare = " = " & sQuote & sQuotedFilter & sQuote
                             Case FilterType.GreaterThan
-                                sSQLOrder = " > " & sQuote & sQuotedFilter & sQuote
+                                sSQLCompare = " > " & sQuote & sQuotedFilter & sQuote
                             Case FilterType.LessThan
-                                sSQLOrder = " < " & sQuote & sQuotedFilter & sQuote
+                                sSQLCompare = " < " & sQuote & sQuotedFilter & sQuote
                             Case FilterType.StartsWith
-                                sSQLOrder = " Like '" & sLikeFilter & "%'"
+                                sSQLCompare = " Like '" & sLikeFilter & "%'"
                         End Select
-                        sSQLWhere = " WHERE Movies.MovieID = Writers.MovieID And Writers." & sField & sSQLOrder
+                        sSQLWhere = " WHERE Movies.MovieID = Writers.MovieID And Writers." & sField & sSQLCompare
                     End If
                     _MovieListCondition = ", Writers" & sSQLWhere
                     dsMovie = DB.DReader("SELECT Distinct Movies.MovieID, Title, [Year] FROM Movies, Writers " & sSQLWhere & " ORDER BY Title")
@@ -295,17 +294,17 @@ Public Class frmMain
                         If sField = "Director" Then sField = "Directedby"
                         Select Case Qualifier
                             Case FilterType.Contains
-                                sSQLOrder = " Like '%" & sLikeFilter & "%'"
+                                sSQLCompare = " Like '%" & sLikeFilter & "%'"
                             Case FilterType.Equals
-                                sSQLOrder = " = " & sQuote & sQuotedFilter & sQuote
+                                sSQLCompare = " = " & sQuote & sQuotedFilter & sQuote
                             Case FilterType.GreaterThan
-                                sSQLOrder = " > " & sQuote & sQuotedFilter & sQuote
+                                sSQLCompare = " > " & sQuote & sQuotedFilter & sQuote
                             Case FilterType.LessThan
-                                sSQLOrder = " < " & sQuote & sQuotedFilter & sQuote
+                                sSQLCompare = " < " & sQuote & sQuotedFilter & sQuote
                             Case FilterType.StartsWith
-                                sSQLOrder = " Like '" & sLikeFilter & "%'"
+                                sSQLCompare = " Like '" & sLikeFilter & "%'"
                         End Select
-                        sSQLWhere = " WHERE " & sField & sSQLOrder
+                        sSQLWhere = " WHERE " & sField & sSQLCompare
                     End If
                     _MovieListCondition = sSQLWhere
                     dsMovie = DB.DReader("SELECT MovieID, Title, [Year] FROM Movies " & sSQLWhere & " ORDER BY Title")
@@ -344,7 +343,7 @@ Public Class frmMain
 
             lvMain.Items.Add(lvItem)
             lvItem = Nothing
-            dMovieList = dMovieList + 1
+            iMovieCount = iMovieCount + 1
         End While
 
         dsMovie.Close()
@@ -355,8 +354,8 @@ Public Class frmMain
 
         ' The panel indexes follow the designer order: 0 status text, 1 group list, 2 displayed, 3
         ' total.
-        sbMain.Panels(2).Text = "  Movie List: " & CStr(dMovieList)
-        _MovieList = dMovieList
+        sbMain.Panels(2).Text = "  Movie List: " & CStr(iMovieCount)
+        _MovieList = iMovieCount
         Status = String.Empty
     End Sub
 
@@ -452,7 +451,7 @@ Public Class frmMain
     Private Sub txtFilter_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtFilter.KeyPress
 
         ' Enter runs the search. Marking the key handled keeps the TextBox from processing it.
-        If e.KeyChar = Chr(13) Then
+        If e.KeyChar = ControlChars.Cr Then
             e.Handled = True
             DoSearch()
         End If
@@ -504,7 +503,7 @@ Public Class frmMain
                     dsGroup = DB.DReader("SELECT Distinct Writer FROM Writers Order By Writer")
             End Select
 
-            Dim MovieCount As Integer = 0
+            Dim GroupCount As Integer = 0
 
             While dsGroup.Read
                 N = N + 1
@@ -522,14 +521,13 @@ Public Class frmMain
                 ' loads the real movies each time the node is opened.
                 objNode.Nodes.Add("")
 
-                ' This counts group entries such as genres or actors, not movies.
-                MovieCount = MovieCount + 1
+                GroupCount = GroupCount + 1
             End While
 
             dsGroup.Close()
             dsGroup = Nothing
 
-            sbMain.Panels(1).Text = "  Group List: " & CStr(MovieCount)
+            sbMain.Panels(1).Text = "  Group List: " & CStr(GroupCount)
 
             With tvMain
                 .EndUpdate()
