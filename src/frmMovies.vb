@@ -4,7 +4,6 @@ Imports System.Text.RegularExpressions
 Imports System.Drawing.Drawing2D
 Imports System.IO
 Imports System.Net
-Imports Microsoft.VisualBasic.Compatibility.VB6
 
 ''' <summary>
 ''' Shows one catalogue entry. Parse fills it from the downloaded page in Response, LoadMovie fills
@@ -141,9 +140,7 @@ Friend Class frmMovies
                 WriterBlock = m.Groups(1).Value
             Next
             If WriterBlock.Length > 0 Then
-                Dim rxWriter As Regex = New Regex(Writer)
                 Matches = Regex.Matches(WriterBlock, Writer, RegexOptions.IgnoreCase)
-                Dim Writer02 As String
                 For Each m In Matches
                     ' A separator is added only once the box already holds text. The first item
                     ' therefore has no leading "; ".
@@ -152,10 +149,9 @@ Friend Class frmMovies
                     End If
                     ' Groups 1 and 2 are joined with one space. When group 2 is empty no trailing
                     ' space is left, e.g. "A" and "" give "A", and "A" and "B" give "A B".
-                    txtWriter.Text = txtWriter.Text & Replace(m.Groups(1).Value & IIf(m.Groups(2).Value = String.Empty, "", " ") & m.Groups(2).Value, "&amp;", "&")
-                    Writer02 = Replace(m.Groups(1).Value & IIf(m.Groups(2).Value = String.Empty, "", " ") & m.Groups(2).Value, "&amp;", "&")
-                    Dim cw As clsWriter = New clsWriter(Writer02)
-                    WriterCollection.Add(cw)
+                    Dim WriterName As String = Replace(m.Groups(1).Value & IIf(m.Groups(2).Value = String.Empty, "", " ") & m.Groups(2).Value, "&amp;", "&")
+                    txtWriter.Text = txtWriter.Text & WriterName
+                    WriterCollection.Add(New clsWriter(WriterName))
                 Next
             End If
             Matches = FindMatches(Genre)
@@ -164,9 +160,7 @@ Friend Class frmMovies
                     txtGenre.Text = txtGenre.Text & "; "
                 End If
                 txtGenre.Text = txtGenre.Text & m.Groups(1).Value
-
-                Dim G As New clsGenre(m.Groups(1).Value)
-                GenreCollection.Add(G)
+                GenreCollection.Add(New clsGenre(m.Groups(1).Value))
             Next
 
 
@@ -220,14 +214,11 @@ Friend Class frmMovies
                 txtColor.Text = m.Groups(1).Value & " " & m.Groups(2).Value
             Next
 
-            Dim Matches1 As MatchCollection
-            Dim mCover As Match
-            Matches1 = FindMatches(Cover)
-            If Matches1.Count > 0 Then
+            Matches = FindMatches(Cover)
+            If Matches.Count > 0 Then
                 ' Only the first cover match is used. Captures(0) is the whole matched text, not a
                 ' group.
-                mCover = Matches1(0)
-                Cover = mCover.Captures(0).Value
+                Cover = Matches(0).Captures(0).Value
             Else
                 Cover = String.Empty
             End If
@@ -341,7 +332,6 @@ Friend Class frmMovies
     ''' </summary>
     Private Function FindMatches(ByVal RegExPattern As String) As MatchCollection
         Try
-            Dim rxBlock As Regex = New Regex(RegExPattern)
             Dim matches As MatchCollection = Regex.Matches(Response, _
                                                       RegExPattern, _
                                                       RegexOptions.IgnoreCase)
@@ -557,16 +547,13 @@ Friend Class frmMovies
             Me._MovieID = DB.ExScalarQuery("SELECT Max(MovieID) As MaxMovieID FROM Movies")
 
             Seq = 0
-            Dim items As System.Windows.Forms.ListView.ListViewItemCollection
-            items = lvCast.Items
-            For Each lvi In items
+            For Each lvi In lvCast.Items
                 ' Sequence starts at 1 and follows the list's current order.
                 Seq = Seq + 1
                 DB.ExNonQuery("INSERT INTO MovieCast (MovieID, [Sequence], Actor, [Character]) Values (" & CStr(Me.MovieID) & ", " & CStr(Seq) & ", " & sQuote & _
                                 DB.SQLSafe(lvi.SubItems.Item(1).Text, True) & sQuote & ", " & sQuote & _
                                 DB.SQLSafe(lvi.Text, True) & sQuote & ")")
             Next lvi
-            items = Nothing
 
             For i = 0 To GenreCollection.Count - 1
                 Genre = GenreCollection(i)
@@ -633,15 +620,12 @@ Friend Class frmMovies
             DB.ExNonQuery("DELETE FROM MovieCast WHERE MovieID = " & CStr(fMovies.MovieID))
 
             Seq = 0
-            Dim items As System.Windows.Forms.ListView.ListViewItemCollection
-            items = Me.lvCast.Items
-            For Each lvi In items
+            For Each lvi In Me.lvCast.Items
                 Seq = Seq + 1
                 DB.ExNonQuery("INSERT INTO MovieCast (MovieID, [Sequence], Actor, [Character]) Values (" & CStr(Me.MovieID) & ", " & CStr(Seq) & ", " & sQuote & _
                                 DB.SQLSafe(lvi.SubItems.Item(1).Text, True) & sQuote & ", " & sQuote & _
                                 DB.SQLSafe(lvi.Text, True) & sQuote & ")")
             Next lvi
-            items = Nothing
 
             DB.ExNonQuery("DELETE FROM Genre WHERE MovieID = " & CStr(fMovies.MovieID))
             For i = 0 To GenreCollection.Count - 1
