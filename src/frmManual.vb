@@ -65,12 +65,12 @@ Public Class frmManual
         Return Nothing
     End Function
 
-    Private Sub SaveJPGWithCompression(ByVal image As Image, ByVal szFileName As String, ByVal lCompression As Long)
+    Private Sub SaveJPGWithCompression(ByVal image As Image, ByVal szFileName As String, ByVal lQuality As Long)
         Try
             Dim eps As System.Drawing.Imaging.EncoderParameters
             eps = New System.Drawing.Imaging.EncoderParameters(1)
             ' JPEG quality runs from 0 to 100, and 100 is the highest quality.
-            eps.Param(0) = New System.Drawing.Imaging.EncoderParameter(System.Drawing.Imaging.Encoder.Quality, lCompression)
+            eps.Param(0) = New System.Drawing.Imaging.EncoderParameter(System.Drawing.Imaging.Encoder.Quality, lQuality)
             Dim ici As System.Drawing.Imaging.ImageCodecInfo
             ici = GetEncoderInfo("image/jpeg")
             Using fs As New FileStream(szFileName, FileMode.Create)
@@ -132,13 +132,12 @@ Public Class frmManual
 
         ' Writers are joined with "; " for display, for example "Smith; Jones". Each one is also
         ' added to WriterCollection as its own entry.
-        For iCount0 As Integer = 0 To Me.lvWriters.Items.Count - 1
+        For i As Integer = 0 To Me.lvWriters.Items.Count - 1
             If fMovies.txtWriter.Text.Length > 1 Then
                 fMovies.txtWriter.Text &= "; "
             End If
-            fMovies.txtWriter.Text &= Me.lvWriters.Items(iCount0).Text
-            Dim writer As New clsWriter(lvWriters.Items(iCount0).Text)
-            fMovies.WriterCollection.Add(writer)
+            fMovies.txtWriter.Text &= Me.lvWriters.Items(i).Text
+            fMovies.WriterCollection.Add(New clsWriter(lvWriters.Items(i).Text))
         Next
 
         ' The loop casts every child of pnlGenre to CheckBox, so the panel must hold only check
@@ -150,18 +149,17 @@ Public Class frmManual
                     fMovies.txtGenre.Text &= "; "
                 End If
                 fMovies.txtGenre.Text &= ckbox.Text
-                Dim genre As New clsGenre(ckbox.Text)
-                fMovies.GenreCollection.Add(genre)
+                fMovies.GenreCollection.Add(New clsGenre(ckbox.Text))
             End If
         Next
 
         ' Each cast row is copied into a new ListViewItem rather than moved, because one
         ' ListViewItem cannot belong to two ListViews. SubItems(1) assumes every row has an actor
         ' column, which both cmdCastAdd_Click and LoadMovie always add.
-        For iCount0 As Integer = 0 To Me.lvCast.Items.Count - 1
+        For i As Integer = 0 To Me.lvCast.Items.Count - 1
             Dim lvItem As New ListViewItem
-            lvItem.Text = Me.lvCast.Items(iCount0).Text
-            lvItem.SubItems.Add(Me.lvCast.Items(iCount0).SubItems(1).Text)
+            lvItem.Text = Me.lvCast.Items(i).Text
+            lvItem.SubItems.Add(Me.lvCast.Items(i).SubItems(1).Text)
             fMovies.lvCast.Items.Add(lvItem)
             lvItem = Nothing
         Next
@@ -216,7 +214,7 @@ Public Class frmManual
             If bInvalid = False Then bInvalid = sFileName.IndexOf(":") >= 0
             If bInvalid = False Then bInvalid = sFileName.IndexOf("*") >= 0
             If bInvalid = False Then bInvalid = sFileName.IndexOf("?") >= 0
-            If bInvalid = False Then bInvalid = sFileName.IndexOf(Chr(34)) >= 0
+            If bInvalid = False Then bInvalid = sFileName.IndexOf(ControlChars.Quote) >= 0
             If bInvalid = False Then bInvalid = sFileName.IndexOf("<") >= 0
             If bInvalid = False Then bInvalid = sFileName.IndexOf(">") >= 0
             If bInvalid = False Then bInvalid = sFileName.IndexOf("|") >= 0
@@ -383,7 +381,7 @@ Public Class frmManual
                 If dsMovies.IsDBNull(4) Then
                     txtYear.Text = String.Empty
                 Else
-                    txtYear.Text = dsMovies.GetString(4).ToString
+                    txtYear.Text = dsMovies.GetString(4)
                 End If
                 If dsMovies.IsDBNull(5) Then
                     txtLanguage.Text = String.Empty
