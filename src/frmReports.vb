@@ -138,7 +138,6 @@ Public Class frmReports
         End With
 
         Dim yStart As Integer = lMarginTop
-        Dim leftMargin As Integer
         Dim fmt As StringFormat = New StringFormat(StringFormatFlags.LineLimit)
 
         Application.DoEvents()
@@ -166,19 +165,17 @@ Public Class frmReports
             ' Re-sorting with the same clause keeps the rows in step with AllMovieIDs, which is
             ' what lets iCount mark where the next page resumes.
             Dim objDR As IDataReader = DB.DReader("SELECT MovieID, IMDbNumber, Title, [Year], Color, Country, Cover, DirectedBy, MovieLanguage, Plot, Rating, Runtime FROM Movies WHERE MovieID IN (" & strIDs & ")" & strOrder)
-            leftMargin = lMarginLeft
             ' Fixed column offsets from the left margin; a long title can run into the Year
             ' column.
-            Dim iWidthYear As Integer = leftMargin + 350
-            Dim iWidthRated As Integer = leftMargin + 400
-            Dim iWidthDirector As Integer = leftMargin + 460
+            Dim iWidthYear As Integer = lMarginLeft + 350
+            Dim iWidthRated As Integer = lMarginLeft + 400
+            Dim iWidthDirector As Integer = lMarginLeft + 460
 
-            Dim NormalFont As New Font("Tahoma", 10, FontStyle.Bold)
-            e.Graphics.DrawString("Title", NormalFont, Brushes.Black, leftMargin, yStart, fmt)
-            e.Graphics.DrawString("Year", NormalFont, Brushes.Black, iWidthYear, yStart, fmt)
-            e.Graphics.DrawString("Rated", NormalFont, Brushes.Black, iWidthRated, yStart, fmt)
-            e.Graphics.DrawString("Director", NormalFont, Brushes.Black, iWidthDirector, yStart, fmt)
-            yStart += NormalFont.Height + 5
+            e.Graphics.DrawString("Title", BoldFont, Brushes.Black, lMarginLeft, yStart, fmt)
+            e.Graphics.DrawString("Year", BoldFont, Brushes.Black, iWidthYear, yStart, fmt)
+            e.Graphics.DrawString("Rated", BoldFont, Brushes.Black, iWidthRated, yStart, fmt)
+            e.Graphics.DrawString("Director", BoldFont, Brushes.Black, iWidthDirector, yStart, fmt)
+            yStart += BoldFont.Height + 5
             e.Graphics.DrawLine(New Pen(Color.DarkGray, 3), lMarginLeft, yStart, iPrintAreaWidth + lMarginLeft, yStart)
             yStart += 5
 
@@ -202,7 +199,7 @@ Public Class frmReports
                         sRated = String.Empty
                     End If
                 End If
-                e.Graphics.DrawString(objDR.GetString(2), PrintFont, Brushes.Black, leftMargin, yStart, fmt)
+                e.Graphics.DrawString(objDR.GetString(2), PrintFont, Brushes.Black, lMarginLeft, yStart, fmt)
                 e.Graphics.DrawString(objDR.GetString(3), PrintFont, Brushes.Black, iWidthYear, yStart, fmt)
                 e.Graphics.DrawString(sRated, PrintFont, Brushes.Black, iWidthRated, yStart, fmt)
                 e.Graphics.DrawString(objDR.GetString(7), PrintFont, Brushes.Black, iWidthDirector, yStart, fmt)
@@ -244,21 +241,21 @@ Public Class frmReports
                 yStart += 3
 
                 e.Graphics.DrawString("Directed By:", BoldFont, Brushes.Black, lMarginLeft, yStart, fmt)
-                e.Graphics.DrawString(objDR.GetString(7), PrintFont, Brushes.Black, New RectangleF(lMarginLeft + 100, yStart + 0, 225, PrintFont.Height))
+                e.Graphics.DrawString(objDR.GetString(7), PrintFont, Brushes.Black, New RectangleF(lMarginLeft + 100, yStart, 225, PrintFont.Height))
                 e.Graphics.DrawString("Language:", BoldFont, Brushes.Black, lMarginLeft + 300, yStart, fmt)
-                e.Graphics.DrawString(objDR.GetString(8), PrintFont, Brushes.Black, New RectangleF(lMarginLeft + 400, yStart + 0, 260, PrintFont.Height))
+                e.Graphics.DrawString(objDR.GetString(8), PrintFont, Brushes.Black, New RectangleF(lMarginLeft + 400, yStart, 260, PrintFont.Height))
                 yStart += PrintFont.Height + 5
 
                 e.Graphics.DrawString("Country:", BoldFont, Brushes.Black, lMarginLeft, yStart, fmt)
-                e.Graphics.DrawString(objDR.GetString(5), PrintFont, Brushes.Black, New RectangleF(lMarginLeft + 100, yStart + 0, 225, PrintFont.Height))
+                e.Graphics.DrawString(objDR.GetString(5), PrintFont, Brushes.Black, New RectangleF(lMarginLeft + 100, yStart, 225, PrintFont.Height))
                 e.Graphics.DrawString("Color:", BoldFont, Brushes.Black, lMarginLeft + 300, yStart, fmt)
-                e.Graphics.DrawString(objDR.GetString(4), PrintFont, Brushes.Black, New RectangleF(lMarginLeft + 400, yStart + 0, 260, PrintFont.Height))
+                e.Graphics.DrawString(objDR.GetString(4), PrintFont, Brushes.Black, New RectangleF(lMarginLeft + 400, yStart, 260, PrintFont.Height))
                 yStart += PrintFont.Height + 5
 
                 e.Graphics.DrawString("Runtime:", BoldFont, Brushes.Black, lMarginLeft, yStart, fmt)
-                e.Graphics.DrawString(objDR.GetString(11) & " min", PrintFont, Brushes.Black, New RectangleF(lMarginLeft + 100, yStart + 0, 225, PrintFont.Height))
+                e.Graphics.DrawString(objDR.GetString(11) & " min", PrintFont, Brushes.Black, New RectangleF(lMarginLeft + 100, yStart, 225, PrintFont.Height))
                 e.Graphics.DrawString("Year:", BoldFont, Brushes.Black, lMarginLeft + 300, yStart, fmt)
-                e.Graphics.DrawString(objDR.GetString(3), PrintFont, Brushes.Black, New RectangleF(lMarginLeft + 400, yStart + 0, 260, PrintFont.Height))
+                e.Graphics.DrawString(objDR.GetString(3), PrintFont, Brushes.Black, New RectangleF(lMarginLeft + 400, yStart, 260, PrintFont.Height))
                 yStart += PrintFont.Height + 5
 
                 Dim iCharsFit As Integer
@@ -268,7 +265,7 @@ Public Class frmReports
                 ' MeasureString wraps the text to the value column width and reports the line
                 ' count, which sets the box height and how far to move down.
                 e.Graphics.MeasureString(objDR.GetString(10), PrintFont, New SizeF(iPrintAreaWidth - 100, iPrintAreaHeight), fmt, iCharsFit, iLinesFilled)
-                e.Graphics.DrawString(objDR.GetString(10), PrintFont, Brushes.Black, New Rectangle(lMarginLeft + 100, yStart + 0, iPrintAreaWidth - 100, PrintFont.Height * iLinesFilled), fmt)
+                e.Graphics.DrawString(objDR.GetString(10), PrintFont, Brushes.Black, New Rectangle(lMarginLeft + 100, yStart, iPrintAreaWidth - 100, PrintFont.Height * iLinesFilled), fmt)
                 ' Empty text measures as 0 lines; a blank line is still kept so the next label
                 ' does not overlap.
                 If iLinesFilled = 0 Then iLinesFilled = 1
@@ -276,7 +273,7 @@ Public Class frmReports
 
                 e.Graphics.DrawString("Plot:", BoldFont, Brushes.Black, lMarginLeft, yStart, fmt)
                 e.Graphics.MeasureString(objDR.GetString(9), PrintFont, New SizeF(iPrintAreaWidth - 100, iPrintAreaHeight), fmt, iCharsFit, iLinesFilled)
-                e.Graphics.DrawString(objDR.GetString(9), PrintFont, Brushes.Black, New Rectangle(lMarginLeft + 100, yStart + 0, iPrintAreaWidth - 100, PrintFont.Height * iLinesFilled), fmt)
+                e.Graphics.DrawString(objDR.GetString(9), PrintFont, Brushes.Black, New Rectangle(lMarginLeft + 100, yStart, iPrintAreaWidth - 100, PrintFont.Height * iLinesFilled), fmt)
                 If iLinesFilled = 0 Then iLinesFilled = 1
                 yStart += PrintFont.Height * iLinesFilled + 5
 
@@ -333,16 +330,16 @@ Public Class frmReports
                 objDR = DB.DReader("SELECT Character, Actor FROM MovieCast WHERE MovieID = " & AllMovieIDs(iCount) & " ORDER BY Sequence")
 
                 ' Example: a printable width of 650 gives (650 - 200) \ 2 = 225 per column.
-                Dim pctWidth As Integer = (iPrintAreaWidth - 200) \ 2  'divide in half and forget the internal decimal meant to solve fractional widths
+                Dim iColumnWidth As Integer = (iPrintAreaWidth - 200) \ 2
 
-                e.Graphics.DrawString("Character", New Font("Tahoma", 10, FontStyle.Bold), Brushes.Black, New RectangleF(lMarginLeft + 200, yStart, pctWidth, PrintFont.Height))
-                e.Graphics.DrawString("Actor", New Font("Tahoma", 10, FontStyle.Bold), Brushes.Black, New RectangleF(lMarginLeft + 200 + pctWidth, yStart, pctWidth, PrintFont.Height))
+                e.Graphics.DrawString("Character", BoldFont, Brushes.Black, New RectangleF(lMarginLeft + 200, yStart, iColumnWidth, PrintFont.Height))
+                e.Graphics.DrawString("Actor", BoldFont, Brushes.Black, New RectangleF(lMarginLeft + 200 + iColumnWidth, yStart, iColumnWidth, PrintFont.Height))
                 yStart += PrintFont.Height
                 e.Graphics.DrawLine(New Pen(Color.DarkGray, 1), lMarginLeft + 200, yStart, iPrintAreaWidth + lMarginLeft, yStart)
                 yStart += 2
                 While objDR.Read
-                    e.Graphics.DrawString(objDR.GetString(0), PrintFont, Brushes.Black, New RectangleF(lMarginLeft + 200, yStart, pctWidth, PrintFont.Height))
-                    e.Graphics.DrawString(objDR.GetString(1), PrintFont, Brushes.Black, New RectangleF(lMarginLeft + 200 + pctWidth, yStart, pctWidth, PrintFont.Height))
+                    e.Graphics.DrawString(objDR.GetString(0), PrintFont, Brushes.Black, New RectangleF(lMarginLeft + 200, yStart, iColumnWidth, PrintFont.Height))
+                    e.Graphics.DrawString(objDR.GetString(1), PrintFont, Brushes.Black, New RectangleF(lMarginLeft + 200 + iColumnWidth, yStart, iColumnWidth, PrintFont.Height))
                     yStart += PrintFont.Height
                     ' Cast rows that do not fit are dropped. A movie never continues onto a second
                     ' page.
