@@ -6,11 +6,11 @@ Public Class frmDownloader
     Private UpdateDatFile As String = "UpdateVersion.xml"
     Private bRenameUntilDownloaded As Boolean = False
 
-    Public Function DownloadFile(ByVal sURL As String, ByVal pProgress As ProgressBar, ByVal Filename As String, ByVal Prefix As String, ByVal Rename As Boolean) As Boolean
+    Public Function DownloadFile(ByVal sURL As String, ByVal pProgress As ProgressBar, ByVal Filename As String, ByVal Suffix As String, ByVal Rename As Boolean) As Boolean
         Dim bytBuffer(999) As Byte
         Dim bytesRead As Int32 = 1
-        Dim TmpFilename As String
-        Dim FinalString As String
+        Dim TargetFilename As String
+        Dim DownloadFilename As String
 
         Try
             ' The files are written to, renamed in and read from the program's folder.
@@ -19,27 +19,27 @@ Public Class frmDownloader
 
             'Creates the web request. 
             Dim hwrDownloader As HttpWebRequest = HttpWebRequest.Create(sURL & GetFilename(Filename))
-            Dim webRequest As HttpWebResponse = hwrDownloader.GetResponse
-            FinalString = Filename & Prefix
-            TmpFilename = FinalString
+            Dim webResponse As HttpWebResponse = hwrDownloader.GetResponse
+            DownloadFilename = Filename & Suffix
+            TargetFilename = DownloadFilename
             If Rename = True Then
-                FinalString = "Downloading_" & FinalString
+                DownloadFilename = "Downloading_" & DownloadFilename
             End If
-            If Not IsInsideFolder(Directory.GetCurrentDirectory(), FinalString) Then
+            If Not IsInsideFolder(Directory.GetCurrentDirectory(), DownloadFilename) Then
                 Throw New ArgumentException("Invalid file name: " & Filename)
             End If
-            If Rename = True AndAlso (Not IsInsideFolder(GetAppPath(), FinalString) OrElse Not IsInsideFolder(GetAppPath(), TmpFilename)) Then
+            If Rename = True AndAlso (Not IsInsideFolder(GetAppPath(), DownloadFilename) OrElse Not IsInsideFolder(GetAppPath(), TargetFilename)) Then
                 Throw New ArgumentException("Invalid file name: " & Filename)
             End If
-            Dim fsNewFile As New FileStream(FinalString, FileMode.Create)
-            Dim filestream As Stream = hwrDownloader.GetResponse.GetResponseStream
+            Dim fsNewFile As New FileStream(DownloadFilename, FileMode.Create)
+            Dim webStream As Stream = hwrDownloader.GetResponse.GetResponseStream
 
             'Sets the maximum value of the progress bar; a server may not give the length (-1).
-            pProgress.Maximum = Math.Max(webRequest.ContentLength, 0)
+            pProgress.Maximum = Math.Max(webResponse.ContentLength, 0)
 
             'Reads from the web.
             Do While bytesRead <> 0
-                bytesRead = filestream.Read(bytBuffer, 0, 1000)
+                bytesRead = webStream.Read(bytBuffer, 0, bytBuffer.Length)
                 fsNewFile.Write(bytBuffer, 0, bytesRead)
 
                 'Increments the progressbar
@@ -49,7 +49,7 @@ Public Class frmDownloader
                 Else
                     pProgress.Value = pProgress.Maximum
                 End If
-                filesizeLabel.Text = "Downloading " & CInt(pProgress.Value / 1024) & "kb of " & CInt(webRequest.ContentLength / 1024) & "kb"
+                filesizeLabel.Text = "Downloading " & CInt(pProgress.Value / 1024) & "kb of " & CInt(webResponse.ContentLength / 1024) & "kb"
                 Application.DoEvents()
             Loop
 
@@ -57,14 +57,14 @@ Public Class frmDownloader
             pProgress.Value = pProgress.Maximum
 
             'Closes the stream.
-            filestream.Close()
+            webStream.Close()
             fsNewFile.Close()
 
             'Rename the file name to the original name.
             DownloadFile = True
             If Rename = True Then
-                File.Delete(GetAppPath() + "\" + TmpFilename)
-                File.Move(GetAppPath() + "\" + FinalString, GetAppPath() + "\" + TmpFilename)
+                File.Delete(GetAppPath() + "\" + TargetFilename)
+                File.Move(GetAppPath() + "\" + DownloadFilename, GetAppPath() + "\" + TargetFilename)
             End If
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Download", MessageBoxButtons.OK, MessageBoxIcon.Stop)
