@@ -35,10 +35,9 @@ Public Class frmSearch
             If bWBStop Then
                 strHTMLSource = "Stopped..."
             Else
-                ' This local hides the field of the same name.
-                Dim doc As mshtml.HTMLDocument
-                doc = CType(AxWB.Document, mshtml.HTMLDocument)
-                strHTMLSource = doc.body.outerHTML
+                Dim htmlDoc As mshtml.HTMLDocument
+                htmlDoc = CType(AxWB.Document, mshtml.HTMLDocument)
+                strHTMLSource = htmlDoc.body.outerHTML
             End If
             lblStatus.Text = String.Empty
             Return strHTMLSource
@@ -53,7 +52,7 @@ Public Class frmSearch
         Me.Close()
     End Sub
     Private Sub cmdSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSearch.Click
-        Dim MoviePageCache, Criteria As String
+        Dim Criteria As String
         Dim match As System.Text.RegularExpressions.Match
         Dim matches As System.Text.RegularExpressions.MatchCollection
         Dim strSearchPat As String
@@ -128,9 +127,8 @@ Public Class frmSearch
                         lblStatus.Text = String.Empty
                     End If
 
-                Catch e2 As Exception
-                    Dim strCaption As String = "Web Site"
-                    MessageBox.Show(e2.Message, strCaption, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Catch ex As Exception
+                    MessageBox.Show(ex.Message, "Web Site", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 End Try
             End If
         End If
@@ -158,10 +156,8 @@ Public Class frmSearch
         IMDBSite = New Settings("IMDb.xml").IMDbAddress
 
         If lvMovieTitles.SelectedItems.Count = 1 Then
-            Dim strURL As String
             ' A single selected row takes priority over the typed criteria.
-            strURL = IMDBSite & "Title?" & lvMovieTitles.SelectedItems.Item(0).SubItems(1).Text
-            OpenBrowser(strURL)
+            OpenBrowser(IMDBSite & "Title?" & lvMovieTitles.SelectedItems.Item(0).SubItems(1).Text)
         Else
             ' A one-character entry is rejected here, even though Search accepts it.
             If Criteria.Length > 1 Then
@@ -270,9 +266,7 @@ Public Class frmSearch
     End Sub
     Private Sub picIMDB_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picIMDB.Click
         If lvMovieTitles.SelectedItems.Count = 1 Then
-            Dim strURL As String
-            strURL = IMDBSite & "Trailers?" & lvMovieTitles.SelectedItems(0).SubItems(1).Text
-            OpenBrowser(strURL)
+            OpenBrowser(IMDBSite & "Trailers?" & lvMovieTitles.SelectedItems(0).SubItems(1).Text)
         End If
     End Sub
 #End Region
