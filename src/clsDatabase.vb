@@ -1,4 +1,3 @@
-Imports ADODB
 Imports System.Data.SqlClient
 Imports System.Data.OleDb
 
@@ -66,8 +65,7 @@ Public Class clsDatabase
         Try
             Select Case DB.SQLType
                 Case SQL_TYPE.SQL_TYPE_ACCESS
-                    Dim da As New OleDbDataAdapter
-                    da = New OleDbDataAdapter(QueryString, AccessDB.ConnectionString)
+                    Dim da As New OleDbDataAdapter(QueryString, AccessDB.ConnectionString)
                     Return da
                 Case SQL_TYPE.SQL_TYPE_SQL
                     Dim da As New SqlDataAdapter(QueryString, SQLDB.ConnectionString)
@@ -134,9 +132,9 @@ Public Class clsDatabase
         Try
             If bDBAccess Then
                 If bIn Then
-                    SQLSafe = Replace(sString, ChrW(34), "''")
+                    SQLSafe = Replace(sString, ControlChars.Quote, "''")
                 Else
-                    SQLSafe = Replace(sString, "''", ChrW(34))
+                    SQLSafe = Replace(sString, "''", ControlChars.Quote)
                 End If
             Else
                 If bIn Then
