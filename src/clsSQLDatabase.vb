@@ -19,9 +19,6 @@ Public Class clsSQLDatabase
     Private m_DataSet As DataSet
     Private m_SQLCommand As SqlCommand
     Private m_OutputParameterName As String
-#Region " Enumerated types "
-
-#End Region
 #Region " Constructors / Destructors "
     Public Sub New()
         MyBase.New()
@@ -190,12 +187,10 @@ Public Class clsSQLDatabase
     ''' </summary>
     Public Function GetDataSet() As DataSet
 
-        Const lQuery As Boolean = True
-
         Dim dbAdapter As New SqlClient.SqlDataAdapter(m_QueryString, m_Connection)
         Dim Results As New DataSet
 
-        If ValidQuery(QueryString) = lQuery Then
+        If ValidQuery(QueryString) Then
             Try
                 dbAdapter.Fill(Results)
                 m_DataSet = Results
@@ -212,11 +207,9 @@ Public Class clsSQLDatabase
 
     Public Function GetDataSet(ByVal QueryString As String) As DataSet
 
-        Const lQuery As Boolean = True
-
         Dim dbAdapter As New SqlClient.SqlDataAdapter(QueryString, m_Connection)
         Dim Results As New DataSet
-        If ValidQuery(QueryString) = lQuery Then
+        If ValidQuery(QueryString) Then
             Try
                 dbAdapter.Fill(Results)
                 m_DataSet = Results
@@ -237,12 +230,10 @@ Public Class clsSQLDatabase
     ''' </summary>
     Public Function GetDataReader() As SqlDataReader
 
-        Const lQuery As Boolean = True
-
         Dim Results As SqlDataReader = Nothing
         Dim QueryCmd As New SqlCommand(m_QueryString, m_Connection)
 
-        If ValidQuery(QueryString) = lQuery Then
+        If ValidQuery(QueryString) Then
             Try
                 Results = QueryCmd.ExecuteReader
             Catch ex As Exception
@@ -258,12 +249,10 @@ Public Class clsSQLDatabase
 
     Public Function GetDataReader(ByVal QueryString As String) As SqlDataReader
 
-        Const lQuery As Boolean = True
-
         Dim Results As SqlDataReader = Nothing
         Dim QueryCmd As New SqlCommand(QueryString, m_Connection)
 
-        If ValidQuery(QueryString) = lQuery Then
+        If ValidQuery(QueryString) Then
             Try
                 Results = QueryCmd.ExecuteReader
             Catch ex As Exception
@@ -279,12 +268,10 @@ Public Class clsSQLDatabase
 
     Public Function ExecuteScalarQuery() As Object
 
-        Const lQuery As Boolean = True
-
         Dim ScalarCmd As New SqlCommand(m_QueryString, m_Connection)
         Dim ScalarValue As Object = Nothing
 
-        If ValidQuery(QueryString) = lQuery Then
+        If ValidQuery(QueryString) Then
             Try
                 ScalarCmd.CommandType = CommandType.Text
                 ScalarValue = ScalarCmd.ExecuteScalar()
@@ -301,12 +288,10 @@ Public Class clsSQLDatabase
 
     Public Function ExecuteScalarQuery(ByVal QueryString As String) As Object
 
-        Const lQuery As Boolean = True
-
         Dim ScalarCmd As New SqlCommand(QueryString, m_Connection)
         Dim ScalarValue As Object = Nothing
 
-        If ValidQuery(QueryString) = lQuery Then
+        If ValidQuery(QueryString) Then
             Try
                 ScalarCmd.CommandType = CommandType.Text
                 ScalarValue = ScalarCmd.ExecuteScalar()
@@ -326,13 +311,9 @@ Public Class clsSQLDatabase
     ''' </summary>
     Public Function GetRecordCount() As Integer
 
-        Const lQuery As Boolean = True
+        If ValidQuery(m_QueryString) Then
 
-        Dim lQueryString As String = m_QueryString
-
-        If ValidQuery(lQueryString) = lQuery Then
-
-            Dim dbAdapter As New SqlClient.SqlDataAdapter(lQueryString, m_Connection)
+            Dim dbAdapter As New SqlClient.SqlDataAdapter(m_QueryString, m_Connection)
             Dim Results As New DataSet
             Dim RecordCount As Integer
 
@@ -354,9 +335,7 @@ Public Class clsSQLDatabase
 
     Public Function GetRecordCount(ByVal QueryString As String) As Integer
 
-        Const lQuery As Boolean = True
-
-        If ValidQuery(QueryString) = lQuery Then
+        If ValidQuery(QueryString) Then
             Dim dbAdapter As New SqlClient.SqlDataAdapter(QueryString, m_Connection)
             Dim Results As New DataSet
             Dim RecordCount As Integer
