@@ -109,28 +109,28 @@ Module INIFile
             Next
         End Function
         Public Sub SaveToFile(ByVal Filename As String)
-            Dim Sec As IO.StreamWriter
+            Dim FileWriter As IO.StreamWriter
             Try
                 ' False overwrites the file rather than appending.
-                Sec = New IO.StreamWriter(Filename, False)
+                FileWriter = New IO.StreamWriter(Filename, False)
                 Dim i As Integer
                 For i = 0 To UBound(Keys)
                     If Keys(i).Header > "" Then
-                        Sec.WriteLine("[" & Keys(i).Header & "]")
+                        FileWriter.WriteLine("[" & Keys(i).Header & "]")
                         Dim j As Integer
                         For j = 0 To UBound(Keys(i).p_Key)
                             If Keys(i).p_Key(j) > "" Then
-                                Sec.WriteLine(Keys(i).p_Key(j) & "=" & Keys(i).p_Value(j))
+                                FileWriter.WriteLine(Keys(i).p_Key(j) & "=" & Keys(i).p_Value(j))
                             End If
                         Next
-                        Sec.WriteLine("")
+                        FileWriter.WriteLine("")
                     End If
                 Next
             Catch ex As Exception
                 ' The caller learns that the file was not written.
                 Throw
             Finally
-                If Not (Sec Is Nothing) Then Sec.Close()
+                If Not (FileWriter Is Nothing) Then FileWriter.Close()
             End Try
         End Sub
         ''' <summary>
@@ -140,11 +140,11 @@ Module INIFile
         Public Sub LoadFromFile(ByVal Filename As String)
             Dim CurrentHead As String = ""
             Dim LineInput As String = ""
-            Dim Sec As IO.StreamReader
+            Dim FileReader As IO.StreamReader
             Try
-                Sec = New IO.StreamReader(Filename)
-                Do While Sec.Peek > -1
-                    LineInput = Sec.ReadLine
+                FileReader = New IO.StreamReader(Filename)
+                Do While FileReader.Peek > -1
+                    LineInput = FileReader.ReadLine
                     ' A "#" anywhere in a line drops the whole line, even when it sits inside a
                     ' value.
                     If InStr(LineInput, "#") = 0 Then
@@ -161,31 +161,29 @@ Module INIFile
             Catch ex As Exception
                 Console.WriteLine("ERROR LOADING .ini " & ex.Message)
             Finally
-                If Not (Sec Is Nothing) Then Sec.Close()
+                If Not (FileReader Is Nothing) Then FileReader.Close()
             End Try
         End Sub
-        Private Function GetHeader(ByVal Header As String) As String
-            Dim ret As String = Header
+        Private Function GetHeader(ByVal Line As String) As String
+            Dim ret As String = Line
             ret = Replace(ret, "[", "")
             ret = Replace(ret, "]", "")
             GetHeader = Trim(ret)
         End Function
-        Private Function GetKey(ByVal Key As String) As String
-            Dim ret As String = Key
-            Dim idx As Integer = InStr(ret, "=")
+        Private Function GetKey(ByVal Line As String) As String
+            Dim idx As Integer = InStr(Line, "=")
             If idx > 0 Then
-                GetKey = Trim(Mid(Key, 1, idx - 1))
+                GetKey = Trim(Mid(Line, 1, idx - 1))
             Else
                 GetKey = ""
             End If
         End Function
-        Private Function GetValue(ByVal Key As String) As String
-            Dim ret As String = Key
-            Dim idx As Integer = InStr(ret, "=")
+        Private Function GetValue(ByVal Line As String) As String
+            Dim idx As Integer = InStr(Line, "=")
             If idx > 0 Then
                 ' Only the first "=" splits the line, so "k = x=y" gives idx 3 and the value
                 ' "x=y".
-                GetValue = Trim(Mid(Key, idx + 1, Len(ret) - idx))
+                GetValue = Trim(Mid(Line, idx + 1, Len(Line) - idx))
             Else
                 GetValue = ""
             End If
