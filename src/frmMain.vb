@@ -398,7 +398,7 @@ Public Class frmMain
 
 #End Region
 
-#Region " Group Box Control Number Selected "
+#Region " Letter Buttons "
 
     ''' <summary>
     ''' All 26 letter buttons share this handler. The button caption is the title prefix searched

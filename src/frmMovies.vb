@@ -81,8 +81,6 @@ Friend Class frmMovies
     ''' </summary>
     Public GenreCollection As New GenreCollection()
     Public WriterCollection As New WriterCollection()
-    Private Genre As clsGenre = Nothing
-    Private Writer As clsWriter = Nothing
     Public Sub Parse()
         Try
             ' Parse can run with no search dialog open. Any failure to close it is ignored.
@@ -556,15 +554,13 @@ Friend Class frmMovies
             Next lvi
 
             For i = 0 To GenreCollection.Count - 1
-                Genre = GenreCollection(i)
                 DB.ExNonQuery("INSERT INTO Genre (MovieID, Genre) Values (" & CStr(Me.MovieID) & ", " & sQuote & _
-                                DB.SQLSafe(Genre.Genre, True) & sQuote & ")")
+                                DB.SQLSafe(GenreCollection(i).Genre, True) & sQuote & ")")
             Next
 
             For i = 0 To WriterCollection.Count - 1
-                Writer = WriterCollection(i)
                 DB.ExNonQuery("INSERT INTO Writers (MovieID, Writer) Values (" & CStr(Me.MovieID) & ", " & sQuote & _
-                                DB.SQLSafe(Writer.Writer, True) & sQuote & ")")
+                                DB.SQLSafe(WriterCollection(i).Writer, True) & sQuote & ")")
             Next
 
             ' Refreshes the main list with its current field, filter and qualifier so the new
@@ -629,16 +625,14 @@ Friend Class frmMovies
 
             DB.ExNonQuery("DELETE FROM Genre WHERE MovieID = " & CStr(fMovies.MovieID))
             For i = 0 To GenreCollection.Count - 1
-                Genre = GenreCollection(i)
                 DB.ExNonQuery("INSERT INTO Genre (MovieID, Genre) Values (" & CStr(Me.MovieID) & ", " & sQuote & _
-                                DB.SQLSafe(Genre.Genre, True) & sQuote & ")")
+                                DB.SQLSafe(GenreCollection(i).Genre, True) & sQuote & ")")
             Next
 
             DB.ExNonQuery("DELETE FROM Writers WHERE MovieID = " & CStr(fMovies.MovieID))
             For i = 0 To WriterCollection.Count - 1
-                Writer = WriterCollection(i)
                 DB.ExNonQuery("INSERT INTO Writers (MovieID, Writer) Values (" & CStr(Me.MovieID) & ", " & sQuote & _
-                                DB.SQLSafe(Writer.Writer, True) & sQuote & ")")
+                                DB.SQLSafe(WriterCollection(i).Writer, True) & sQuote & ")")
             Next
 
             fMain.LoadMovieList(False, fMain.sField, fMain.sFilter, fMain.Qualifier)
