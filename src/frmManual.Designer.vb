@@ -22,7 +22,7 @@ Partial Class frmManual
     Friend WithEvents ckRomance As System.Windows.Forms.CheckBox
     Friend WithEvents ckMystery As System.Windows.Forms.CheckBox
     Friend WithEvents ckMusical As System.Windows.Forms.CheckBox
-    Friend WithEvents War As System.Windows.Forms.CheckBox
+    Friend WithEvents ckWar As System.Windows.Forms.CheckBox
     Friend WithEvents ckHorror As System.Windows.Forms.CheckBox
     Friend WithEvents ckFantasy As System.Windows.Forms.CheckBox
     Friend WithEvents ckFamily As System.Windows.Forms.CheckBox
@@ -113,7 +113,7 @@ Partial Class frmManual
         Me.ckRomanticComedy = New System.Windows.Forms.CheckBox
         Me.ckScienceFiction = New System.Windows.Forms.CheckBox
         Me.ckThriller = New System.Windows.Forms.CheckBox
-        Me.War = New System.Windows.Forms.CheckBox
+        Me.ckWar = New System.Windows.Forms.CheckBox
         Me.ckWestern = New System.Windows.Forms.CheckBox
         Me.lblTitle = New System.Windows.Forms.Label
         Me.txtCountry = New System.Windows.Forms.TextBox
@@ -203,7 +203,7 @@ Partial Class frmManual
         '
         Me.pnlGenre.BackColor = System.Drawing.SystemColors.ControlLightLight
         Me.pnlGenre.BorderStyle = System.Windows.Forms.BorderStyle.Fixed3D
-        Me.pnlGenre.Controls.AddRange(New System.Windows.Forms.Control() {Me.ckAction, Me.ckAdventure, Me.ckAnimation, Me.ckComedy, Me.ckCrime, Me.ckDocumentary, Me.ckDrama, Me.ckErotica, Me.ckFamily, Me.ckFantasy, Me.ckHorror, Me.ckMusical, Me.ckMystery, Me.ckRomance, Me.ckRomanticComedy, Me.ckScienceFiction, Me.ckThriller, Me.War, Me.ckWestern})
+        Me.pnlGenre.Controls.AddRange(New System.Windows.Forms.Control() {Me.ckAction, Me.ckAdventure, Me.ckAnimation, Me.ckComedy, Me.ckCrime, Me.ckDocumentary, Me.ckDrama, Me.ckErotica, Me.ckFamily, Me.ckFantasy, Me.ckHorror, Me.ckMusical, Me.ckMystery, Me.ckRomance, Me.ckRomanticComedy, Me.ckScienceFiction, Me.ckThriller, Me.ckWar, Me.ckWestern})
         Me.pnlGenre.Location = New System.Drawing.Point(488, 56)
         Me.pnlGenre.Name = "pnlGenre"
         Me.pnlGenre.Size = New System.Drawing.Size(184, 312)
@@ -362,14 +362,14 @@ Partial Class frmManual
         Me.ckThriller.TabIndex = 151
         Me.ckThriller.Text = "Thriller"
         '
-        'War
+        'ckWar
         '
-        Me.War.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.War.Location = New System.Drawing.Point(6, 274)
-        Me.War.Name = "War"
-        Me.War.Size = New System.Drawing.Size(168, 16)
-        Me.War.TabIndex = 134
-        Me.War.Text = "War"
+        Me.ckWar.Font = New System.Drawing.Font("Tahoma", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.ckWar.Location = New System.Drawing.Point(6, 274)
+        Me.ckWar.Name = "ckWar"
+        Me.ckWar.Size = New System.Drawing.Size(168, 16)
+        Me.ckWar.TabIndex = 134
+        Me.ckWar.Text = "War"
         '
         'ckWestern
         '
