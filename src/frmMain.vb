@@ -352,9 +352,7 @@ Public Class frmMain
         Call StatusTotal()
 
 
-        ' The panel indexes follow the designer order: 0 status text, 1 group list, 2 displayed, 3
-        ' total.
-        sbMain.Panels(2).Text = "  Movie List: " & CStr(iMovieCount)
+        Displayed.Text = "  Movie List: " & CStr(iMovieCount)
         _MovieList = iMovieCount
         Status = String.Empty
     End Sub
@@ -368,7 +366,7 @@ Public Class frmMain
 
     Private Sub StatusTotal()
         _TotalMovies = CType(DB.ExScalarQuery("SELECT Count(*) FROM Movies"), Integer)
-        sbMain.Panels(3).Text = "  Total: " & CStr(_TotalMovies)
+        Total.Text = "  Total: " & CStr(_TotalMovies)
     End Sub
 
 
@@ -389,7 +387,7 @@ Public Class frmMain
 
     Public WriteOnly Property Status() As String
         Set(ByVal Value As String)
-            sbMain.Panels(0).Text = Value
+            StatusText.Text = Value
             ' DoEvents repaints at once but also processes queued input, so other handlers can run
             ' in the middle of a caller.
             System.Windows.Forms.Application.DoEvents()
@@ -527,7 +525,7 @@ Public Class frmMain
             dsGroup.Close()
             dsGroup = Nothing
 
-            sbMain.Panels(1).Text = "  Group List: " & CStr(GroupCount)
+            GroupList.Text = "  Group List: " & CStr(GroupCount)
 
             With tvMain
                 .EndUpdate()
@@ -586,7 +584,7 @@ Public Class frmMain
             End While
             dsGroup.Close()
             dsGroup = Nothing
-            sbMain.Panels(1).Text = "  Group List (" & sMovieGroup & "): " & CStr(ListCount)
+            GroupList.Text = "  Group List (" & sMovieGroup & "): " & CStr(ListCount)
 
         Catch ex As Exception
             If dsGroup IsNot Nothing Then dsGroup.Close()

@@ -8,7 +8,7 @@ Public Class frmManual
         InitializeComponent()
 
         'Add any initialization after the InitializeComponent() call.
-        ManualTabs.TabPages(0).Selected = True
+        tabMovie.Selected = True
         ' Starts the fade-in as soon as the dialog is built.
         tmFadeIn.Enabled = True
 
@@ -89,7 +89,7 @@ Public Class frmManual
     Private Sub cmdOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOK.Click
         If Not ValidateImageName() Then
             MessageBox.Show("Cover File Name is not valid.", "Cover File Name", MessageBoxButtons.OK, MessageBoxIcon.Information)
-            ManualTabs.TabPages(2).Selected = True
+            tabCover.Selected = True
             txtCoverFileName.Focus()
             Exit Sub
         End If

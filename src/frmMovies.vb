@@ -684,8 +684,8 @@ Friend Class frmMovies
         ' The two columns split the list width less 20 pixels, e.g. a 344-pixel list gives 162 for
         ' each column.
         Dim ColWidth As Integer = (Me.lvCast.Size.Width - 20) / 2
-        Me.lvCast.Columns(0).Width = ColWidth
-        Me.lvCast.Columns(1).Width = ColWidth
+        Me.Role.Width = ColWidth
+        Me.Actor.Width = ColWidth
 
         ' Stores the width so the next resize scales from this size, not from the first one.
         PrevFormWidth = Me.Size.Width
