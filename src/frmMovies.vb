@@ -422,7 +422,7 @@ Friend Class frmMovies
                         Me.ImageName = String.Empty
                     Else
                         Me.ImageName = DB.SQLSafe(.GetString(7), False)
-                        ImageFile = GetAppPath() & "\Covers\" & DB.SQLSafe(.GetString(7), False)
+                        ImageFile = GetAppPath() & "\Covers\" & Me.ImageName
                         If System.IO.File.Exists(ImageFile) Then
                             Me.imgCover.Image = ResizeImage(True, Me.imgCover.Size, ImageFile, Nothing)
                         Else
@@ -488,8 +488,9 @@ Friend Class frmMovies
                     If Me.txtWriter.Text.Length > 1 Then
                         Me.txtWriter.Text = Me.txtWriter.Text & "; "
                     End If
-                    Me.txtWriter.Text = Me.txtWriter.Text & DB.SQLSafe(.GetString(0), False)
-                    WriterCollection.Add(New clsWriter(DB.SQLSafe(.GetString(0), False)))
+                    Dim WriterName As String = DB.SQLSafe(.GetString(0), False)
+                    Me.txtWriter.Text = Me.txtWriter.Text & WriterName
+                    WriterCollection.Add(New clsWriter(WriterName))
                 Loop
                 .Close()
             End With
@@ -498,8 +499,9 @@ Friend Class frmMovies
                     If Me.txtGenre.Text.Length > 1 Then
                         Me.txtGenre.Text = Me.txtGenre.Text & "; "
                     End If
-                    Me.txtGenre.Text = Me.txtGenre.Text & DB.SQLSafe(.GetString(0), False)
-                    GenreCollection.Add(New clsGenre(DB.SQLSafe(.GetString(0), False)))
+                    Dim GenreName As String = DB.SQLSafe(.GetString(0), False)
+                    Me.txtGenre.Text = Me.txtGenre.Text & GenreName
+                    GenreCollection.Add(New clsGenre(GenreName))
                 Loop
                 .Close()
             End With
