@@ -32,7 +32,7 @@ Public Class frmDownloader
                 Throw New ArgumentException("Invalid file name: " & Filename)
             End If
             Dim fsNewFile As New FileStream(DownloadFilename, FileMode.Create)
-            Dim webStream As Stream = hwrDownloader.GetResponse.GetResponseStream
+            Dim webStream As Stream = webResponse.GetResponseStream
 
             'Sets the maximum value of the progress bar; a server may not give the length (-1).
             pProgress.Maximum = Math.Max(webResponse.ContentLength, 0)
